@@ -11,7 +11,7 @@ Public Sub New()
     'Add any initialization after the InitializeComponent() call
 End Sub
 
-<STAThread()> Private Shared Sub Main()
+<STAThread()> Public Shared Sub Main()
     Application.Run(New frmLogin)
 End Sub
 

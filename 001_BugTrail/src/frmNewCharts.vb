@@ -49,7 +49,7 @@ Public Class frmNewCharts
     End Sub
     Private Sub btnShowGraphs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowGraphs.Click
         ' A True result is treated as an invalid connection and stops the run before any query.
-        If DorlefenRegistration.sConnection.CheckUserLog Then
+        If sConnection.CheckUserLog Then
             MessageBox.Show("Your connection is no longer valid" & vbCrLf & "Please contact your system administrator", p_Message)
             Exit Sub
         End If
@@ -83,7 +83,7 @@ Public Class frmNewCharts
 
         sSqlSelect = getQuery()
 
-        dt = DorlefenRegistration.sConnection.getTable(sSqlSelect)
+        dt = sConnection.getTable(sSqlSelect)
         ' The draw routines clear these angle tables and set them to Nothing, and Hashtable.Add
         ' throws on a repeated key. All six tables are therefore recreated before each run.
         If SevDictionary IsNot Nothing Then
@@ -193,7 +193,7 @@ Public Class frmNewCharts
     ''' </summary>
     Private Sub GetUserProjectsFromTable()
         Dim vwProjects As DataView
-        vwProjects = DorlefenRegistration.sConnection.getView("Select * from UserProjects where MyStatus = 'N' And UserName = '" & Replace(p_UserName, "'", "''") & "'")
+        vwProjects = sConnection.getView("Select * from UserProjects where MyStatus = 'N' And UserName = '" & Replace(p_UserName, "'", "''") & "'")
         If Not (vwProjects Is Nothing) Then
             If Not (cmbProject.DataSource Is Nothing) Then
                 cmbProject.DataSource = Nothing
@@ -225,7 +225,7 @@ Public Class frmNewCharts
         If CType(cmbProject.Tag, String) = "N" Then Exit Sub
         sSelect = "Select ModuleId, Module from tblModule Where ProjectId = '" & cmbProject.SelectedValue & "'"
 
-        dt = DorlefenRegistration.sConnection.getTable(sSelect)
+        dt = sConnection.getTable(sSelect)
         cmbModule.BeginUpdate()
         If Not (dt Is Nothing) Then
             dr = dt.NewRow
@@ -267,7 +267,7 @@ Public Class frmNewCharts
         If CType(cmbModule.Tag, String) = "N" Then Exit Sub
         sSelect = "Select ProgramId, Program from tblProgram Where ModuleId = '" & cmbModule.SelectedValue & "'"
 
-        dt = DorlefenRegistration.sConnection.getTable(sSelect)
+        dt = sConnection.getTable(sSelect)
         cmbProgram.BeginUpdate()
         If Not (dt Is Nothing) Then
             dr = dt.NewRow
@@ -303,7 +303,7 @@ Public Class frmNewCharts
 
         strSelect = "select UserName from tblUserMaster where MyStatus='N' or MyStatus='R' order by UserId"
 
-        vwUsers = DorlefenRegistration.sConnection.getView(strSelect)
+        vwUsers = sConnection.getView(strSelect)
 
         If Not (vwUsers Is Nothing) Then
             vwUsers.Sort = "UserName"
@@ -439,7 +439,7 @@ Public Class frmNewCharts
 
         sSelect = "select DTypeId, DefectType from tblDTypes order by DTypeId"
 
-        dt = DorlefenRegistration.sConnection.getTable(sSelect)
+        dt = sConnection.getTable(sSelect)
         If Not (dt Is Nothing) Then
             dr = dt.NewRow
             dr(0) = 0
@@ -470,7 +470,7 @@ Public Class frmNewCharts
         Dim dr As DataRow
 
         sSelect = "select DSeverityId, Severity from tblDSeverities order by DSeverityId "
-        dt = DorlefenRegistration.sConnection.getTable(sSelect)
+        dt = sConnection.getTable(sSelect)
         If Not (dt Is Nothing) Then
             dr = dt.NewRow
             dr(0) = 0
@@ -502,7 +502,7 @@ Public Class frmNewCharts
 
         sSelect = "select DStatusId, DefectStatus from tblDStatus order by DStatusId"
 
-        dt = DorlefenRegistration.sConnection.getTable(sSelect)
+        dt = sConnection.getTable(sSelect)
         If Not (dt Is Nothing) Then
             dr = dt.NewRow
             dr(0) = 0
@@ -534,7 +534,7 @@ Public Class frmNewCharts
 
         sSelect = "select DPriorityId, Priority from tblDPriorities order by DPriorityId"
 
-        dt = DorlefenRegistration.sConnection.getTable(sSelect)
+        dt = sConnection.getTable(sSelect)
         If Not (dt Is Nothing) Then
             dr = dt.NewRow
             dr(0) = 0
@@ -566,7 +566,7 @@ Public Class frmNewCharts
         Dim dr As DataRow
 
         sSelect = "select DReproducibleId, Reproducible from tblDReproducibles order by DReproducibleId"
-        dt = DorlefenRegistration.sConnection.getTable(sSelect)
+        dt = sConnection.getTable(sSelect)
         If Not (dt Is Nothing) Then
             dr = dt.NewRow
             dr(0) = 0
@@ -947,7 +947,7 @@ Public Class frmNewCharts
         Dim vwProjects As DataView
         If p_modUserId <> 0 Then
             sSelect = "Select ProjectStatus from tblUserMaster where UserId = " & p_modUserId
-            vwProjects = DorlefenRegistration.sConnection.getView(sSelect)
+            vwProjects = sConnection.getView(sSelect)
             If Not (vwProjects Is Nothing) Then
                 StrUpStatus = vwProjects(0)("ProjectStatus").ToString()
                 If StrUpStatus = "" Then

@@ -4,6 +4,7 @@ Option Explicit On
 Imports System.Resources
 
 Partial Public Class frmRoleMaster
+    Private ctlContainer As Control
 
     Public Sub New()
         MyBase.New()

@@ -304,41 +304,41 @@ Public Class frmUserMaster
 
            cmdUsers = sConnection.Open_Command(strSQL, cnUsers)
 
-           prmUsers = sConnection.get_Parameter("@UserId", CType(DbType.Int32, Integer))
+           prmUsers = sConnection.get_Parameter("@UserId", CType(System.Data.DbType.Int32, Integer))
            prmUsers.Value = intNewId.ToString.Trim
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
 
-           prmUsers = sConnection.get_Parameter("@UserName", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@UserName", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = txtLoginName.Text.Trim()
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
-           prmUsers = sConnection.get_Parameter("@DisplayName", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@DisplayName", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = txtUserName.Text.Trim
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
-           prmUsers = sConnection.get_Parameter("@ContactName", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@ContactName", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = IIf(cmbContacts.SelectedIndex = -1, "", cmbContacts.Text.Trim.Trim)
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
 
-           prmUsers = sConnection.get_Parameter("@Password", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@Password", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = strPassword
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
 
-           prmUsers = sConnection.get_Parameter("@RoleId", CType(DbType.Int32, Integer))
+           prmUsers = sConnection.get_Parameter("@RoleId", CType(System.Data.DbType.Int32, Integer))
            prmUsers.Value = GetRoleIdByName()
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
 
-           prmUsers = sConnection.get_Parameter("@MyStatus", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@MyStatus", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = "N"
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
@@ -390,35 +390,35 @@ Public Class frmUserMaster
            cnUsers = sConnection.open_Connection()
            cmdUsers = sConnection.Open_Command(strSQL, cnUsers)
 
-           prmUsers = sConnection.get_Parameter("@UserName", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@UserName", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = txtLoginName.Text
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
-           prmUsers = sConnection.get_Parameter("@DisplayName", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@DisplayName", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = txtUserName.Text
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
-           prmUsers = sConnection.get_Parameter("@ContactName", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@ContactName", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = IIf(cmbContacts.SelectedIndex = -1, "", cmbContacts.Text.Trim.Trim)
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
            prmUsers = Nothing
            If txtPassword.Enabled = True Then
-               prmUsers = sConnection.get_Parameter("@Password", CType(DbType.String, Integer))
+               prmUsers = sConnection.get_Parameter("@Password", CType(System.Data.DbType.String, Integer))
                prmUsers.Value = strPassword
                cmdUsers.Parameters.Add(prmUsers)
                prmUsers = Nothing
            End If
 
-           prmUsers = sConnection.get_Parameter("@RoleId", CType(DbType.Int32, Integer))
+           prmUsers = sConnection.get_Parameter("@RoleId", CType(System.Data.DbType.Int32, Integer))
            prmUsers.Value = GetRoleIdByName()
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
 
-           prmUsers = sConnection.get_Parameter("@MyStatus", CType(DbType.String, Integer))
+           prmUsers = sConnection.get_Parameter("@MyStatus", CType(System.Data.DbType.String, Integer))
            prmUsers.Value = "N"
            cmdUsers.Parameters.Add(prmUsers)
            prmUsers = Nothing
