@@ -23,6 +23,7 @@ Public Class frmCDKeyRegistration
         Else
             ' Hyphens are removed before TestKey sees the key.
             strCDKey = strCDKey.Replace("-", "")
+            strRegistration = strCDKey & ";;;"
             If (TestKey(strCDKey) = True) Then
                 ' OpenSubKey returns Nothing if the Bug Trail key does not exist, and writing
                 ' under LocalMachine needs rights to that key.
@@ -299,7 +300,7 @@ Public Class frmCDKeyRegistration
     End Sub
     Private Sub txtCDKey1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCDKey1.KeyUp
         ' Ctrl+V in the first box spreads a pasted key over all five boxes.
-        If e.Control And e.KeyValue = 86 Then
+        If e.Control And e.KeyCode = Keys.V Then
             Dim clipBoardObj As IDataObject = Clipboard.GetDataObject
             strMsg = txtCDKey1.Text.Trim.ToString
             If clipBoardObj.GetDataPresent(DataFormats.Text) Then
