@@ -181,7 +181,7 @@ Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventAr
 End Sub
 
 Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-    Application.Exit()
+    Me.Close()
 End Sub
 
 Private Sub btnDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDetails.Click
@@ -348,7 +348,10 @@ Private Sub btnSNChange_Click(ByVal sender As System.Object, ByVal e As System.E
 End Sub
 
 Private Sub frmLogin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-    Application.Exit()
+    ' Application.Exit closes this form again; that close must not call it once more. After a
+    ' logout the hidden main window closes first, so that its closing runs as it does on Exit.
+    If e.CloseReason = CloseReason.ApplicationExitCall Then Exit Sub
+    If p_frmMain IsNot Nothing Then p_frmMain.Close() Else Application.Exit()
 End Sub
 
 End Class

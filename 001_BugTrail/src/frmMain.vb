@@ -136,6 +136,8 @@ Partial Public Class frmMain
         p_frmCloseProgress.Close()
         p_frmCloseProgress = Nothing
         ' Ends the whole application, including a login form opened by an earlier logout.
+        ' Application.Exit closes this form again, so the handler lets go first.
+        RemoveHandler Me.Closing, AddressOf frmMain_Closing
         Application.Exit()
     End Sub
 
