@@ -96,7 +96,7 @@ INSERT INTO tblUserMaster VALUES (1, 'All', 'All', '', '', 0, 'R', 'A');
 INSERT INTO tblUserMaster VALUES (2, 'Admin', 'Administrator', '', 'EC-31-3B-5C-F7-30-29-50-59-84-89-93-2C-18-3C-8F', 1, 'N', 'A');
 -- Id 0 stands for "no module / no program" in defects; the lists hide it with ModuleId <> 0 / ProgramId <> 0.
 INSERT INTO tblModule VALUES (0, '(Select an item from the list)', 0, '', 'N');
-INSERT INTO tblProgram VALUES (0, '(Select an item from the list)', 0, 0, '', 'N');
+INSERT INTO tblProgram VALUES (0, '(Select an item from the list)', 0, NULL, '', 'N');
 INSERT INTO tblMailOptions VALUES ('N', '', '25', '', '', '', '', '');
 INSERT INTO tblSInformation VALUES ('Win32_OperatingSystem', 'Operating System', 'N'),
   ('Win32_Processor', 'Processor', 'N'), ('Win32_ComputerSystem', 'Computer System', 'N');

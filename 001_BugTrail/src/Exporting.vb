@@ -57,7 +57,7 @@ Public Class Exporting
         objdr = objcmd.ExecuteReader()
         ' For example, "C:\Reports\Bugs.html" gives "Bugs", then "Bugs_files", and strImgDirPath
         ' becomes "C:\Reports\Bugs_files".
-        strImgDirName = fileName.Substring(fileName.ToString.LastIndexOf("\") + 1)
+        strImgDirName = Path.GetFileName(fileName)
         ' The file name must contain ".html" in any case, or LastIndexOf returns -1 and Substring
         ' throws.
         strImgDirName = strImgDirName.Substring(0, strImgDirName.ToString.ToLower.LastIndexOf(".html"))
@@ -179,19 +179,20 @@ Public Class Exporting
                 End If
 
                 ' The first column of the query is treated as the screenshot. Only rows where it
-                ' is not DBNull write an image and update defectId, the reporter and the system
-                ' information.
+                ' is not DBNull write an image; every row updates defectId, the reporter and the
+                ' system information.
                 If objdr(0).GetType IsNot Type.GetType("System.DBNull") Then
                     'save the image to disk and insert the record into the table...
                     saveImgToDisk(CType(objdr("imgData"), Byte()), strImgDirPath & "\" & imgcount.ToString & ".png")
                     'insert the image into the file...
                     insertImage(".\" & strImgDirName & "\" & imgcount.ToString & ".png", sw)
                     insertRemarks(sw, objdr("comment").ToString, Convert.ToInt32(linecount))
+                End If
 
                     defectId = objdr("defectid").ToString.Trim
                     imgcount += 1
 
-                    ' The reporter shown is the one on the defect's last screenshot row.
+                    ' The reporter shown is the one on the defect's last row.
                     defRaisedBy = GetDisplayName(objdr("username").ToString())
 
                     If chkSystemInformation = True Then
@@ -200,10 +201,9 @@ Public Class Exporting
                         End If
                     End If
 
-                End If
             Loop While objdr.Read
 
-            ' An imgcount above 1 means at least one screenshot row was written, so the last
+            ' An imgcount above 1 means at least one row was written, so the last
             ' defect still needs its closing section here.
             If imgcount > 1 Then
                 'start the row for the defect id..
@@ -340,7 +340,7 @@ Public Class Exporting
 
     Private Shared Sub InsertSystemInformation(ByVal sw As StreamWriter, ByVal sysInformation As String)
         sw.WriteLine("<b>System Parameters</b><br>")
-        sw.WriteLine(WebUtility.HtmlEncode(sysInformation) & "<br>")
+        sw.WriteLine(sysInformation & "<br>")
     End Sub
 
     'this method is used to clear the process... it clear the files and that particular folder...

@@ -82,7 +82,7 @@ Public Class frmDocument
             Dim strSql1 As String
             Dim dtDt As DataTable = New DataTable("Document")
             Dim dtImg As DataTable = New DataTable()
-            Dim dtNew As DataTable = New DataTable()
+            dtNew = New DataTable("Document")
 
             strSql = getQuery1()
 

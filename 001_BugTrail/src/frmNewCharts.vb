@@ -416,10 +416,8 @@ Public Class frmNewCharts
         If cmbDefectPriority.Text.Trim.ToLower <> "all" Then sSqlWhere = sSqlWhere & " DefectPriority='" & cmbDefectPriority.Text.Trim.Replace("'", "''") & "' and "
         If cmbDefectSeverity.Text.Trim.ToLower <> "all" Then sSqlWhere = sSqlWhere & " DefectSeviarity='" & cmbDefectSeverity.Text.Trim.Replace("'", "''") & "' and "
         If cmbDefecttype.Text.Trim.ToLower <> "all" Then sSqlWhere = sSqlWhere & " Defecttype='" & cmbDefecttype.Text.Trim.Replace("'", "''") & "' and "
-        ' The DateTime is written in its default string form, which follows the current culture
-        ' and carries the picker's time of day.
-        If dtpFromDt.Checked = True Then sSqlWhere = sSqlWhere & " expReportedDt >= '" & dtpFromDt.Value & "' and "
-        If dtpToDt.Checked = True Then sSqlWhere = sSqlWhere & " expReportedDt <= '" & dtpToDt.Value & "' and "
+        If dtpFromDt.Checked = True Then sSqlWhere = sSqlWhere & " expReportedDt >= '" & dtpFromDt.Value.ToString("yyyy-MM-dd") & "' and "
+        If dtpToDt.Checked = True Then sSqlWhere = sSqlWhere & " expReportedDt <= '" & dtpToDt.Value.ToString("yyyy-MM-dd") & "' and "
         If cmbReproducible.Text.Trim.ToLower <> "all" Then sSqlWhere = sSqlWhere & " reproducible='" & cmbReproducible.Text.Trim.Replace("'", "''") & "' and "
         If cmbDefectStatus.Text.Trim.ToLower <> "all" Then sSqlWhere = sSqlWhere & " DStatus='" & cmbDefectStatus.Text.Trim.Replace("'", "''") & "' and "
         sSqlWhere = sSqlWhere & " status='N'"
@@ -597,10 +595,6 @@ Public Class frmNewCharts
         End If
         If type = "DefectType" Then
             Dim dtsum As Single = 0.0
-            ' When a module is selected, this runs fillPrograms for it, which rebinds cmbProgram
-            ' before the counts are taken.
-            cmbModule_SelectedIndexChanged(Nothing, Nothing)        ' Fill Modules
-
             ' Index 0 of each lookup combo is the added "All" row, so the categories start at 1,
             ' and column 1 of each row holds the category name. Hashtable.Add throws if a name
             ' appears twice in the list.
