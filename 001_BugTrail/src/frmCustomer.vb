@@ -348,7 +348,7 @@ Public Class frmCustomer
             dTran = Obj_Connection.BeginTransaction()
             Try
                 sSql = "update tblCustomer set Customer='" & txtCustomer.Text.Trim & "',Phone='" & txtPhone.Text.Trim & "',Address='" & txtAddress.Text.Trim & "',Fax='" & txtFax.Text.Trim & "',MyStatus='N' where CustomerId=" & CustomerId.ToString & ""
-                If Not sConnection.excuteCommand(sSql, Obj_Connection, dTran) Then Exit Sub
+                If Not sConnection.excuteCommand(sSql, Obj_Connection, dTran) Then dTran.Rollback() : Exit Sub
                 sSql = ""
                 sSql = "delete from tblCustContacts where CustomerId=" & CustomerId.ToString
                 sConnection.excuteCommand(sSql, Obj_Connection, dTran)
@@ -384,7 +384,7 @@ Public Class frmCustomer
             dTran = Obj_Connection.BeginTransaction
             Try
                 sSql = "insert into tblCustomer (CustomerId,Customer,Address,phone,Fax,MyStatus) values(" & CustomerId.ToString & ",'" & txtCustomer.Text.Trim & "','" & txtAddress.Text.Trim & "','" & txtPhone.Text.Trim & "','" & txtFax.Text.Trim & "','N')"
-                If Not sConnection.excuteCommand(sSql, Obj_Connection, dTran) Then Exit Sub
+                If Not sConnection.excuteCommand(sSql, Obj_Connection, dTran) Then dTran.Rollback() : Exit Sub
                 iLoop = 0
                 While iLoop <= tblSelContacts.Rows.Count - 1
                     ContactId = Convert.ToDecimal(tblContacts.Select("contact='" & tblSelContacts.Rows(iLoop).Item(0) & "'")(0).Item(0))

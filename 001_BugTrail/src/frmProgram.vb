@@ -411,7 +411,7 @@ Public Class frmProgram
                 cmbProject.SelectedIndex = If(dt.Rows(0)("ProjectId").GetType().FullName.ToString = "System.DBNull", -1, cmbProject.FindString(DefectLog.getProjectById(dt.Rows(0)("ProjectId").ToString), -1))
                 cmbProject_SelectedIndexChanged(Me, System.EventArgs.Empty)
                 If dt.Rows(0)("ModuleId").GetType.FullName.ToString.Trim <> "System.DBNull" Then
-                    cmbModule.SelectedValue = dt.Rows(0)("ModuleId").ToString
+                    cmbModule.SelectedValue = dt.Rows(0)("ModuleId")
 
                 End If
 

@@ -37,7 +37,7 @@ Public Class frmProject
             blnDeactivated = False
             fillCustomers()
             fillContacts()
-            If cmbProject.Text.Trim <> "(New Defect)" Then
+            If cmbProject.Text.Trim <> "(New Project)" Then
                 getPrjContacts()
             End If
             SetAccessControl()
