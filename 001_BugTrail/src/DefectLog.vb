@@ -51,8 +51,10 @@ Public Class DefectLog
             dtImage.Rows.Add(p_l_dtr_Images)
 
             ' ImagePath is joined by plain concatenation, so it must end with a path separator.
-            ' Unlike ReplaceImage, this call passes no image format.
-            NewImage.Save(ImagePath & p_l_dtr_Images.Item(0).ToString.Trim & ".jpg")
+            ' Unlike ReplaceImage, this call keeps the image's own format.
+            Using fs As New FileStream(ImagePath & p_l_dtr_Images.Item(0).ToString.Trim & ".jpg", FileMode.Create)
+                NewImage.Save(fs, NewImage.RawFormat)
+            End Using
             cImageId = p_l_dtr_Images.Item(0).ToString
             Return ImagePath & p_l_dtr_Images.Item(0).ToString.Trim & ".jpg"
         Else
@@ -93,7 +95,9 @@ Public Class DefectLog
             p_l_dtr_Image.Item(2) = ImageRemarks.Replace("'", "''")
             p_l_dtr_Image.EndEdit()
 
-            NewImage.Save(ImagePath & cImageId.ToString.Trim & ".jpg", Imaging.ImageFormat.Jpeg)
+            Using fs As New FileStream(ImagePath & cImageId.ToString.Trim & ".jpg", FileMode.Create)
+                NewImage.Save(fs, Imaging.ImageFormat.Jpeg)
+            End Using
             Return ImagePath & p_l_dtr_Image.Item(0).ToString.Trim & ".jpg"
         Else
             Return Nothing

@@ -110,7 +110,7 @@ Public Class HandleAttachments
                     End If
                 Next
                 strDelDbRecords = "Delete from tblDAttachments Where sFileStatus = 'New'"
-                strDelDfRecords = "Delete from tblDFiles as a, tblDAttachments as b where a.defectid = b.Defectid and a.sFileName in (Select sFileName from tblDAttachments where sFileStatus = 'New')"
+                strDelDfRecords = "Delete from tblDFiles where exists (Select * from tblDAttachments as b where b.DefectId = tblDFiles.DefectId and b.sFileName = tblDFiles.sFileName and b.sFileStatus = 'New')"
                 ' tblDFiles goes first because its delete takes file names from the 'New' rows of
                 ' tblDAttachments, which the next command removes.
                 excuteCommand(strDelDfRecords)

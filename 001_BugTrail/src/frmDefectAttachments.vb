@@ -134,7 +134,7 @@ Public Class frmDefectAttachments
         Dim i As Integer
         CheckFileName = False
         If sFName <> "" Then
-            sFileName = sFName.Substring(sFName.LastIndexOf("\") + 1)
+            sFileName = IO.Path.GetFileName(sFName)
             If lstAttachments.Items.Count > 0 Then
 
                 While i <= lstAttachments.Items.Count - 1
@@ -302,13 +302,13 @@ Public Class frmDefectAttachments
                     ' after it are skipped, and no success message is shown.
                     If CheckFileName(strTargetFname) = False Then
                         Try
-                            sOnlyFile = strTargetFname.Substring(strTargetFname.LastIndexOf("\") + 1)
+                            sOnlyFile = IO.Path.GetFileName(strTargetFname)
                             sTargetF = strDefId & "_" & sOnlyFile
                             If Not System.IO.Directory.Exists(strTargetDir) Then
                                 System.IO.Directory.CreateDirectory(strTargetDir)
                             End If
                             FileCopy(strTargetFname, strTargetDir & "\" & sTargetF)
-                            lstAttachments.Items.Add(strTargetFname.Substring(strTargetFname.LastIndexOf("\") + 1).ToString)
+                            lstAttachments.Items.Add(IO.Path.GetFileName(strTargetFname).ToString)
                             'Insert the file to database with status New
                             sSQLcmd = "Insert into tblDAttachments(DefectId, sFileName, sFilePath, sFileStatus) Values('" & Replace(strDefId, "'", "''") & "','" & Replace(sOnlyFile, "'", "''") & "','" & Replace(strTargetDir, "'", "''") & "','New')"
                             'insert the file to the binary table.

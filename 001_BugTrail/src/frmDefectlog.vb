@@ -14,6 +14,7 @@ Public Class frmDefectlog
     Private pId As String
     Private drawG As Boolean
     Private zoom As Boolean ' used to maximize snapshot
+    Private zoomBounds As New Hashtable ' the snapshot layout before drawing mode, restored after it
     Private cButton As System.Windows.Forms.ToolBarButton
     Private strUPStatus As String
     Private blnActionDone As Boolean
@@ -99,6 +100,7 @@ Public Class frmDefectlog
 
     Private Sub frmDefectlog_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
         ClearLocalCopies()
+        p_frmMain.tlbDrawings.Visible = False
         p_frmDefectLog = Nothing
     End Sub
 
@@ -286,6 +288,7 @@ Public Class frmDefectlog
         picSnapshot.SizeMode = PictureBoxSizeMode.AutoSize
         picSnapshot.Size = New Size(512, 360)
         Panel1.Size = New Size(520, 368)
+        For Each c As Control In zoomBounds.Keys : c.Bounds = CType(zoomBounds(c), Rectangle) : Next
         cmbDefectId.Focus()
         p_frmDefectLog.picSnapshot.ActiveTool = ImageAnnotation.oImageAnnotate.DrawToolType.SELECT_TOOL
     End Sub
@@ -599,6 +602,8 @@ Public Class frmDefectlog
         ' Until the first fill sets this, cmbDefectId_SelectedIndexChanged returns at once, so the
         ' binding events above do not load a defect on the first call.
         blnFormLoaded = True
+        ' Rebinding leaves (New Defect) selected without a usable event, so the form is reset here.
+        cmbDefectId_SelectedIndexChanged(Me, System.EventArgs.Empty)
 
         dtDefectId = Nothing
     End Sub
@@ -1073,7 +1078,7 @@ Public Class frmDefectlog
         Dim iDialog As DialogResult
         Dim strDefFormat As String
         Dim blnReplace As Boolean = False
-        If Convert.ToBoolean(Clipboard.GetDataObject.GetFormats(True).Length <> 0) Then
+        If Clipboard.GetDataObject IsNot Nothing AndAlso Clipboard.GetDataObject.GetFormats(True).Length <> 0 Then
 
             strDefFormat = Clipboard.GetDataObject.GetFormats(True).GetValue(0).ToString
             ' Allow only image or text to be cut
@@ -1120,7 +1125,7 @@ Public Class frmDefectlog
                     Else
                         picSnapshot.Image = Nothing
                         picSnapshot.Image = tmpImg.GetData(DataFormats.Bitmap)
-                        DefectLog.updateImage(Application.StartupPath & "\" & cmbProject.Text.Trim & "\" & cmbDefectId.Text.Trim & "\", txtImageRemarks.Text, picSnapshot)
+                        DefectLog.updateImage(Application.StartupPath & IIf(cmbDefectId.Text.Trim = "(New Defect)", "\Temp\", "\" & cmbProject.Text.Trim & "\") & cmbDefectId.Text.Trim & "\", txtImageRemarks.Text, picSnapshot)
                         lblPasteImage.Visible = False
                     End If
                 End If
@@ -1405,7 +1410,7 @@ Public Class frmDefectlog
         ' Only the first listed format is checked, and only System.Drawing.Bitmap passes. This
         ' makes Ctrl+V stricter than the context-menu paste, which also takes Embed Source and
         ' Office shape formats.
-        If Not Convert.ToBoolean(Clipboard.GetDataObject.GetFormats(True).Length = 0) Then
+        If Clipboard.GetDataObject IsNot Nothing AndAlso Clipboard.GetDataObject.GetFormats(True).Length <> 0 Then
             strDefFormat = Clipboard.GetDataObject.GetFormats(True).GetValue(0).ToString
 
             If strDefFormat = "System.Drawing.Bitmap" Then
@@ -1595,6 +1600,7 @@ Public Class frmDefectlog
     Private Sub mniZoom_Click(ByVal sender As Object, ByVal e As EventArgs)
         If Not picSnapshot.Image Is Nothing Then
             If zoom = False Then
+                For Each c As Control In New Control() {gbSnapshot, Panel1, lblNoOfImages, pnImgOperations, txtImageRemarks} : zoomBounds(c) = c.Bounds : Next
                 gbSnapshot.Left = gbDefectLog.Left
                 gbSnapshot.Top = gbDefectLog.Top
                 gbSnapshot.Height = gbDefectLog.Height
@@ -1663,6 +1669,7 @@ Public Class frmDefectlog
                 picSnapshot.SizeMode = PictureBoxSizeMode.AutoSize
                 picSnapshot.Size = New Size(512, 360)
                 Panel1.Size = New Size(520, 368)
+                For Each c As Control In zoomBounds.Keys : c.Bounds = CType(zoomBounds(c), Rectangle) : Next
 
                 picSnapshot.ContextMenu = Nothing
                 picSnapshot.ContextMenu = m
@@ -1678,7 +1685,7 @@ Public Class frmDefectlog
         If e.Button = MouseButtons.Right Then
             ' Run this only for the context menu
             If picSnapshot.ContextMenu.MenuItems.Count = 3 Then
-                If Not Convert.ToBoolean(Clipboard.GetDataObject.GetFormats(True).Length = 0) Then
+                If Clipboard.GetDataObject IsNot Nothing AndAlso Clipboard.GetDataObject.GetFormats(True).Length <> 0 Then
 
                     Dim strDefFormat As String
                     strDefFormat = Clipboard.GetDataObject.GetFormats(True).GetValue(0).ToString
@@ -1951,9 +1958,10 @@ Public Class frmDefectlog
     ''' <summary>
     ''' Called directly with Nothing arguments from many places, so it must not read sender or e. A
     ''' non-empty remark also writes the shown image under Temp\&lt;defect&gt;\. updateRemarks runs
-    ''' even when the box is empty.
+    ''' even when the box is empty. With no image shown the text waits for the next image.
     ''' </summary>
     Private Sub txtImageRemarks_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        If picSnapshot.Image Is Nothing Then Exit Sub
         If txtImageRemarks.Text.Length > 0 Then
             ' saves the image
             DefectLog.updateImage(Application.StartupPath & "\Temp\" & cmbDefectId.Text.Trim & "\", txtImageRemarks.Text, picSnapshot)
@@ -1970,7 +1978,7 @@ Public Class frmDefectlog
         ' A user can only draw when the image is zoomed
         If e.Button = MouseButtons.Right Then
             If picSnapshot.ContextMenu.MenuItems.Count = 3 Then
-                If Not Convert.ToBoolean(Clipboard.GetDataObject.GetFormats(True).Length = 0) Then
+                If Clipboard.GetDataObject IsNot Nothing AndAlso Clipboard.GetDataObject.GetFormats(True).Length <> 0 Then
 
                     Dim strDefFormat As String
                     strDefFormat = Clipboard.GetDataObject.GetFormats(True).GetValue(0).ToString

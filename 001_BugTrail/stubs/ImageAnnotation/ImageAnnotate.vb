@@ -97,7 +97,9 @@ Namespace ImageAnnotation
                 g.DrawImage(Image, 0, 0, Image.Width, Image.Height)
                 DrawShapes(g)
             End Using
-            bmp.Save(path, Imaging.ImageFormat.Png)
+            Using fs As New IO.FileStream(path, IO.FileMode.Create)
+                bmp.Save(fs, Imaging.ImageFormat.Png)
+            End Using
             Image = bmp
             If GraphicsList IsNot Nothing Then GraphicsList.Clear()
             ImageChanged = False
