@@ -12,6 +12,8 @@ Public Sub New()
 End Sub
 
 <STAThread()> Public Shared Sub Main()
+    ' Mono ends the program on an error a handler leaves unhandled (Windows offers to go on): report it instead.
+    AddHandler Application.ThreadException, Sub(s, ev) MessageBox.Show(ev.Exception.Message, p_Message)
     Application.Run(New frmLogin)
 End Sub
 
@@ -158,6 +160,8 @@ Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventAr
     If CheckIfValidUser() Then
         If CheckIfActive() Then
             SetUserDefaults()
+            ' The main window a logout hid goes now; left hidden, Mono cannot close it at Exit.
+            If Not p_frmMain Is Nothing Then p_frmMain.Dispose()
             p_frmMain = New frmMain
             p_frmMain.Show()
             Me.Hide()
@@ -202,11 +206,11 @@ Private Sub btnAbout_Click(ByVal sender As System.Object, ByVal e As System.Even
     End If
 End Sub
 
-Private Sub txtUserName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+Private Sub txtUserName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUserName.GotFocus
     txtUserName.SelectAll()
 End Sub
 
-Private Sub txtPassword_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+Private Sub txtPassword_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.GotFocus
     txtPassword.SelectAll()
 End Sub
 

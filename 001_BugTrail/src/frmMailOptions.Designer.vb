@@ -199,7 +199,7 @@ Partial Class frmMailOptions
         Me.btnSave.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnSave.Location = New System.Drawing.Point(24, 312)
         Me.btnSave.Name = "btnSave"
-        Me.btnSave.Size = New System.Drawing.Size(116, 24)
+        Me.btnSave.Size = New System.Drawing.Size(116, 28)
         Me.btnSave.TabIndex = 16
         Me.btnSave.Text = "&Save Settings"
         '
@@ -209,7 +209,7 @@ Partial Class frmMailOptions
         Me.btnSendTest.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnSendTest.Location = New System.Drawing.Point(144, 312)
         Me.btnSendTest.Name = "btnSendTest"
-        Me.btnSendTest.Size = New System.Drawing.Size(116, 24)
+        Me.btnSendTest.Size = New System.Drawing.Size(116, 28)
         Me.btnSendTest.TabIndex = 17
         Me.btnSendTest.Text = "Send &Test Mail"
         '
@@ -218,7 +218,7 @@ Partial Class frmMailOptions
         Me.btnReset.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnReset.Location = New System.Drawing.Point(264, 312)
         Me.btnReset.Name = "btnReset"
-        Me.btnReset.Size = New System.Drawing.Size(116, 24)
+        Me.btnReset.Size = New System.Drawing.Size(116, 28)
         Me.btnReset.TabIndex = 18
         Me.btnReset.Text = "&Reset"
         '
@@ -227,7 +227,7 @@ Partial Class frmMailOptions
         Me.btnExit.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnExit.Location = New System.Drawing.Point(384, 312)
         Me.btnExit.Name = "btnExit"
-        Me.btnExit.Size = New System.Drawing.Size(116, 24)
+        Me.btnExit.Size = New System.Drawing.Size(116, 28)
         Me.btnExit.TabIndex = 19
         Me.btnExit.Text = "&Close"
         '

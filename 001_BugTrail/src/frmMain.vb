@@ -135,6 +135,10 @@ Partial Public Class frmMain
         p_frmCloseProgress.Cursor = Cursors.Default
         p_frmCloseProgress.Close()
         p_frmCloseProgress = Nothing
+        ' Application.Exit closes this window before its children, which Mono cannot do.
+        For Each child As Form In Me.MdiChildren
+            child.Dispose()
+        Next
         ' Ends the whole application, including a login form opened by an earlier logout.
         ' Application.Exit closes this form again, so the handler lets go first.
         RemoveHandler Me.Closing, AddressOf frmMain_Closing

@@ -397,7 +397,9 @@ Public Class frmUserActionList
 
         End If
 
-        If Not dtTmpDT Is Nothing Then
+        ' As for the information items: with no rows the table gets no columns either, since Mono's
+        ' read-only DataGrid fails entering an empty grid that has columns.
+        If Not dtTmpDT Is Nothing AndAlso dtTmpDT.Rows.Count > 0 Then
 
             Dim intj As Integer = 0
             While intj <= dtTmpDT.Columns.Count - 1
