@@ -31,16 +31,7 @@ Public Class DefectLogTests
     ' Logs Admin in (trial dialog closed with "Continue"), which opens the defect log.
     Private Shared Function Open(ByVal dialogs As Dialogs) As frmMain
         p_frmDefectLog = Nothing : p_DefectID = Nothing : p_ActionItem = "" : p_InfoItem = ""
-        Dim onForm As Action(Of Form) = dialogs.OnForm
-        dialogs.OnForm = Sub(f) CType(f.Controls.Find("cmdClose", True)(0), Button).PerformClick()
-        Dim login As New frmLogin
-        login.Show()
-        login.txtUserName.Text = "Admin"
-        login.txtPassword.Text = "Change123"
-        login.btnOk.PerformClick()
-        dialogs.OnForm = onForm
-        dialogs.Texts.Clear()
-        Return p_frmMain
+        Return TestSupport.LogIn(dialogs)
     End Function
 
     ' Answers the open-file dialogs with the given files in turn and the trial dialog with "Continue".
@@ -48,7 +39,7 @@ Public Class DefectLogTests
         Dim queue As New Queue(Of String)(files)
         Return Sub(f)
                    If TypeOf f Is frmRegister Then
-                       CType(f.Controls.Find("cmdClose", True)(0), Button).PerformClick()
+                       Press(f, "cmdClose")
                        Return
                    End If
                    Dim name As Control = f.Controls.Cast(Of Control)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)
@@ -66,14 +57,6 @@ Public Class DefectLogTests
         End Using
         Return file
     End Function
-
-    Private Shared Sub Press(ByVal bar As ToolBar, ByVal button As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(button)})
-    End Sub
-
-    Private Shared Sub Pick(ByVal combo As ComboBox, ByVal text As String)
-        combo.SelectedIndex = combo.FindStringExact(text)
-    End Sub
 
     ' Drags the mouse over the picture with the left button down.
     Private Shared Sub Drag(ByVal c As Control, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)

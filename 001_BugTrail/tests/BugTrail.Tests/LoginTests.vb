@@ -5,7 +5,7 @@ Public Class LoginTests
     ' Shows frmLogin as the program does: the trial dialog is closed with "Continue", the
     ' default-password notice is answered, then the user's name and password are typed.
     Private Function ShowLogin(ByVal user As String, ByVal password As String, ByVal dialogs As Dialogs) As frmLogin
-        dialogs.OnForm = Sub(f) Click(f, "cmdClose")
+        dialogs.OnForm = Sub(f) Press(f, "cmdClose")
         Dim form As New frmLogin
         form.Show()
         form.txtUserName.Text = user
@@ -28,20 +28,16 @@ Public Class LoginTests
         End Using
     End Sub
 
-    Private Shared Sub Click(ByVal f As Form, ByVal button As String)
-        CType(f.Controls.Find(button, True)(0), Button).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub TrialDialogRefusesAKeyAndContinues()
         Using dialogs As New Dialogs()
             Dim register As New frmRegister
             register.Show()
             register.Controls.Find("regTextBox1", True)(0).Text = "ABCDE-FGHIJ-KLMNO-PQRST-UVWXY"
-            Click(register, "cmdOK")
+            Press(register, "cmdOK")
             Assert.Equal({"Invalid Key"}, dialogs.Texts)
             Assert.True(register.Visible)
-            Click(register, "cmdClose")
+            Press(register, "cmdClose")
             Assert.False(register.Visible)
             Assert.NotEqual("asRegistered", regStatus)
         End Using

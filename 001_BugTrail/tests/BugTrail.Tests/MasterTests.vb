@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports BugTrail
 
 ' The master data jobs, each opened from frmMain as a user opens it and saved or deleted through
@@ -10,26 +9,8 @@ Public Class MasterTests
     Private Shared Function Login(ByVal user As String, ByVal password As String, ByVal dialogs As Dialogs) As frmMain
         p_frmCustomer = Nothing : p_frmContacts = Nothing : p_frmProject = Nothing : p_frmModule = Nothing
         p_frmProgram = Nothing : p_frmOtherMasters = Nothing : p_frmDefectStatus = Nothing : p_frmDefectLog = Nothing
-        Dim onForm As Action(Of Form) = dialogs.OnForm
-        dialogs.OnForm = Sub(f) CType(f.Controls.Find("cmdClose", True)(0), Button).PerformClick()
-        Dim form As New frmLogin
-        form.Show()
-        form.txtUserName.Text = user
-        form.txtPassword.Text = password
-        form.btnOk.PerformClick()
-        dialogs.OnForm = onForm
-        dialogs.Texts.Clear()
-        Return p_frmMain
+        Return TestSupport.LogIn(dialogs, user, password)
     End Function
-
-    ' Clicks a button of one of frmMain's tool bars.
-    Private Shared Sub Press(ByVal bar As ToolBar, ByVal button As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(button)})
-    End Sub
-
-    Private Shared Sub Pick(ByVal combo As ComboBox, ByVal text As String)
-        combo.SelectedIndex = combo.FindStringExact(text)
-    End Sub
 
     <Fact>
     Public Sub CustomerIsAddedEditedAndDeleted()

@@ -36,14 +36,7 @@ Public Class ReportTests
     ' Logs in as Admin (trial dialog closed with "Continue") and returns frmMain.
     Private Shared Function Login(ByVal dialogs As Dialogs) As frmMain
         p_frmDocument = Nothing : p_frmNewCharts = Nothing : p_frmDefectLog = Nothing
-        dialogs.OnForm = Sub(f) CType(f.Controls.Find("cmdClose", True)(0), Button).PerformClick()
-        Dim form As New frmLogin
-        form.Show()
-        form.txtUserName.Text = "Admin"
-        form.txtPassword.Text = "Change123"
-        form.btnOk.PerformClick()
-        dialogs.OnForm = Nothing
-        Return p_frmMain
+        Return TestSupport.LogIn(dialogs)
     End Function
 
     ' Opens Reports > Defect List and shows every defect of the project.

@@ -46,12 +46,8 @@ Public Class SessionTests
     ' Returns the new main window, or Nothing when the login is refused.
     Private Shared Function LogIn(ByVal user As String, ByVal password As String, Optional ByVal form As frmLogin = Nothing) As frmMain
         Dim before As frmMain = p_frmMain
-        Using dialogs As New Dialogs(DialogResult.OK, Sub(f) Press(f, "cmdClose"))
-            If form Is Nothing Then form = New frmLogin
-            form.Show()
-            form.txtUserName.Text = user
-            form.txtPassword.Text = password
-            form.btnOk.PerformClick()
+        Using dialogs As New Dialogs()
+            TestSupport.LogIn(dialogs, user, password, form)
         End Using
         Return If(p_frmMain Is before, Nothing, p_frmMain)
     End Function
@@ -75,20 +71,6 @@ Public Class SessionTests
         If Directory.Exists(inbox) Then Array.ForEach(Directory.GetFiles(inbox), AddressOf File.Delete)
         Return inbox
     End Function
-
-    ' Runs act once for each modal form, after the watcher's tick, so that the message boxes it raises are answered too.
-    Private Shared Function Once(ByVal act As Action(Of Form)) As Action(Of Form)
-        Dim seen As New HashSet(Of Form)
-        Return Sub(f) If seen.Add(f) Then f.BeginInvoke(New MethodInvoker(Sub() act(f)))
-    End Function
-
-    Private Shared Sub Press(ByVal f As Form, ByVal button As String)
-        CType(f.Controls.Find(button, True)(0), Button).PerformClick()
-    End Sub
-
-    Private Shared Sub Pick(ByVal box As ComboBox, ByVal text As String)
-        box.SelectedIndex = box.FindStringExact(text)
-    End Sub
 
     <Fact>
     Public Sub PasswordHashIsMd5OfTheUtf16Text()

@@ -21,25 +21,7 @@ Public Class SystemTests
     ' Logs Admin in (the trial dialog closed with "Continue"); frmMain opens the defect log.
     Private Shared Function Login(ByVal dialogs As Dialogs) As frmMain
         p_frmDefectLog = Nothing : p_frmSystemInformation = Nothing : p_frmDefectStatus = Nothing
-        dialogs.OnForm = Sub(f) CType(f.Controls.Find("cmdClose", True)(0), Button).PerformClick()
-        Dim form As New frmLogin
-        form.Show()
-        form.txtUserName.Text = "Admin"
-        form.txtPassword.Text = "Change123"
-        form.btnOk.PerformClick()
-        dialogs.OnForm = Nothing
-        dialogs.Texts.Clear()
-        Return p_frmMain
-    End Function
-
-    ' Works a modal form once, after the watcher's tick has returned.
-    Private Shared Function Once(ByVal work As Action(Of Form)) As Action(Of Form)
-        Dim seen As New List(Of Form)
-        Return Sub(f)
-                   If seen.Contains(f) Then Return
-                   seen.Add(f)
-                   f.BeginInvoke(Sub() work(f))
-               End Sub
+        Return TestSupport.LogIn(dialogs)
     End Function
 
     <Fact>

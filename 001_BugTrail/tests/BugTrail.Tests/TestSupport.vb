@@ -25,6 +25,42 @@ Public Module TestSupport
         BugTrail.sConnection.BTConnectionString = BugTrail.sConnection.getCnString()
     End Sub
 
+    ' Logs user in through frmLogin as the program does: the trial dialog goes on with "Continue",
+    ' and the message boxes shown meanwhile are answered and forgotten. Returns p_frmMain.
+    Public Function LogIn(ByVal dialogs As Dialogs, Optional ByVal user As String = "Admin", Optional ByVal password As String = "Change123", Optional ByVal form As BugTrail.frmLogin = Nothing) As BugTrail.frmMain
+        Dim onForm As Action(Of Form) = dialogs.OnForm
+        dialogs.OnForm = Sub(f) Press(f, "cmdClose")
+        If form Is Nothing Then form = New BugTrail.frmLogin
+        form.Show()
+        form.txtUserName.Text = user
+        form.txtPassword.Text = password
+        form.btnOk.PerformClick()
+        dialogs.OnForm = onForm
+        dialogs.Texts.Clear()
+        Return BugTrail.BTMainModule.p_frmMain
+    End Function
+
+    ' Clicks a form's button by its name (most of them are private).
+    Public Sub Press(ByVal f As Form, ByVal button As String)
+        CType(f.Controls.Find(button, True)(0), Button).PerformClick()
+    End Sub
+
+    ' Clicks a button of one of frmMain's tool bars.
+    Public Sub Press(ByVal bar As ToolBar, ByVal button As ToolBarButton)
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(button)})
+    End Sub
+
+    Public Sub Pick(ByVal combo As ComboBox, ByVal text As String)
+        combo.SelectedIndex = combo.FindStringExact(text)
+    End Sub
+
+    ' Runs act once for each modal form, after the watcher's tick, so that the message boxes it
+    ' raises are answered too.
+    Public Function Once(ByVal act As Action(Of Form)) As Action(Of Form)
+        Dim seen As New HashSet(Of Form)
+        Return Sub(f) If seen.Add(f) Then f.BeginInvoke(New MethodInvoker(Sub() act(f)))
+    End Function
+
     ' Runs sql on the test database and returns the first value.
     Public Function Scalar(ByVal sql As String) As Object
         Dim cn As IDbConnection = BugTrail.sConnection.open_Connection()
