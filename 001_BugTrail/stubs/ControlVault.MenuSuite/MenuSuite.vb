@@ -85,6 +85,7 @@ Namespace ControlVault.MenuSuite
 
         Private Sub DrawItem(ByVal sender As Object, ByVal e As DrawItemEventArgs)
             Dim item As MenuItem = CType(sender, MenuItem)
+            If Not item.Visible Then Return
             Dim selected As Boolean = (e.State And DrawItemState.Selected) = DrawItemState.Selected
             e.Graphics.FillRectangle(If(selected, SystemBrushes.Highlight, SystemBrushes.Menu), e.Bounds)
             If item.Text = "-" Then
