@@ -467,8 +467,9 @@ Public Class frmDefectlog
         End If
 
         Dim sSQL As String
-        ' Programs are not filtered by status and are sorted by ProgramId, not by name.
+        ' Programs are sorted by ProgramId, not by name. A new defect lists active programs only.
         sSQL = "Select ProgramId, Program from tblProgram Where ModuleId = '" & SqlText(Convert.ToString(cmbModule.SelectedValue)) & "'"
+        If cmbDefectId.Text = "(New Defect)" OrElse cmbDefectId.Text = "" Then sSQL &= " And MyStatus = 'N'"
 
         Dim dtPrograms As DataTable
         Dim drNew As DataRow

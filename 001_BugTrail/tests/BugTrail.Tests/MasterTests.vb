@@ -183,6 +183,9 @@ Public Class MasterTests
                 Pick(p_frmDefectLog.cmbProject, "Web Shop")
                 Assert.Equal(status = "N", p_frmDefectLog.cmbModule.FindStringExact("Cart") <> -1)
             Next
+            ' The deactivated program is not offered for a new defect.
+            Pick(p_frmDefectLog.cmbModule, "Cart")
+            Assert.Equal(-1, p_frmDefectLog.cmbProgram.FindStringExact("Pay"))
 
             p.Activate()
             Pick(p.cmbPrograms, "Pay")
