@@ -91,14 +91,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' Rows and columns are numbered from 1. Numbers are kept as numbers, Nothing/DBNull as a
         ' blank cell and anything else (strings too) as its text.
-        Public Property Cells(ByVal row As Object, ByVal col As Object) As Object
-            Get
-                Dim r As IRow = sheet.GetRow(CInt(row) - 1)
-                Dim c As ICell = If(r Is Nothing, Nothing, r.GetCell(CInt(col) - 1))
-                If c Is Nothing Then Return Nothing
-                If c.CellType = CellType.Numeric Then Return c.NumericCellValue
-                Return c.StringCellValue
-            End Get
+        Public WriteOnly Property Cells(ByVal row As Object, ByVal col As Object) As Object
             Set(ByVal value As Object)
                 Dim r As IRow = If(sheet.GetRow(CInt(row) - 1), sheet.CreateRow(CInt(row) - 1))
                 Dim c As ICell = r.CreateCell(CInt(col) - 1)
