@@ -84,12 +84,15 @@ CREATE VIEW Document AS
     LEFT JOIN tblDefectSysInformation s ON s.DefectId = w.DefectId;
 
 INSERT INTO tblRoleMaster VALUES (1, 'Administrator', 'Full rights on every function', 'N');
+-- Guest: the role the user master preselects for a new user; no rights, as a new role starts in the role master.
+INSERT INTO tblRoleMaster VALUES (2, 'Guest', '', 'N');
 INSERT INTO tblFunctionMaster VALUES (1, 'Defects-New'), (2, 'Masters-Customers'), (3, 'Masters-Contacts'),
   (4, 'Masters-Projects'), (5, 'Masters-Modules'), (6, 'Masters-Programs'), (7, 'Masters-UserMaster'),
   (8, 'Masters-RoleMaster'), (9, 'Masters-Priorities'), (10, 'Masters-Severities'), (11, 'Masters-Reproducibles'),
   (12, 'Masters-DefectTypes'), (13, 'Masters-DefectStatus'), (14, 'Reports-DefectList'), (15, 'Reports-Analysis'),
   (16, 'Options-Preferences'), (17, 'Options-SystemParameters'), (18, 'Help-Registration');
 INSERT INTO tblRoleFunctions SELECT 1, FunctionId, 'Full' FROM tblFunctionMaster;
+INSERT INTO tblRoleFunctions SELECT 2, FunctionId, 'None' FROM tblFunctionMaster;
 -- "All" is the reserved entry the report filters select (MyStatus R: no login, not listed as a user).
 INSERT INTO tblUserMaster VALUES (1, 'All', 'All', '', '', 0, 'R', 'A');
 -- Admin / Change123: Password is BTUsers.encryptPwd("Change123"), MD5 of the UTF-16LE text.

@@ -285,10 +285,10 @@ Public Class MasterTests
     <Fact>
     Public Sub RightsNoneAndViewLimitTheMasterScreens()
         FreshDatabase()
-        Scalar("insert into tblRoleMaster values (2, 'Clerk', '', 'N')")
-        Scalar("insert into tblRoleFunctions select 2, FunctionId, case when FunctionName in ('Masters-Customers', 'Masters-Priorities') then 'None' " &
+        Scalar("insert into tblRoleMaster values (3, 'Clerk', '', 'N')")
+        Scalar("insert into tblRoleFunctions select 3, FunctionId, case when FunctionName in ('Masters-Customers', 'Masters-Priorities') then 'None' " &
                "when FunctionName like 'Masters-%' then 'View' else 'Full' end from tblFunctionMaster")
-        Scalar("insert into tblUserMaster values (3, 'Clerk', 'Clerk', '', '" & BTUsers.encryptPwd("Clerk1") & "', 2, 'N', 'A')")
+        Scalar("insert into tblUserMaster values (3, 'Clerk', 'Clerk', '', '" & BTUsers.encryptPwd("Clerk1") & "', 3, 'N', 'A')")
         Scalar("insert into tblProjects values (1, 'WEB', 'Web Shop', '', '', 0, '', 'N')")
         Using dialogs As New Dialogs()
             Dim main As frmMain = Login("Clerk", "Clerk1", dialogs)

@@ -17,8 +17,8 @@ Public Class SessionTests
         "INSERT INTO tblDefectLog VALUES ('ALP-1','ALP',1,0,'2026-12-01','Bug','High','High',2,'Crash on save','N','Always','New','N')," &
         "('BET-1','BET',2,0,'2026-12-02','Bug','Low','Low',2,'Typo','N','Always','New','N');" &
         "INSERT INTO tblDefectHistory VALUES (1,'ALP-1',1,2,'12/1/2026',-1,'',''),(2,'BET-1',1,2,'12/2/2026',-1,'','');" &
-        "INSERT INTO tblRoleMaster VALUES (2,'Viewer','','N');" &
-        "INSERT INTO tblRoleFunctions SELECT 2, FunctionId, CASE FunctionId WHEN 2 THEN 'None' ELSE 'View' END FROM tblFunctionMaster;"
+        "INSERT INTO tblRoleMaster VALUES (3,'Viewer','','N');" &
+        "INSERT INTO tblRoleFunctions SELECT 3, FunctionId, CASE FunctionId WHEN 2 THEN 'None' ELSE 'View' END FROM tblFunctionMaster;"
 
     ' Each test starts on a fresh seeded database with no window of an earlier test and nobody logged in.
     Public Sub New()
@@ -80,7 +80,7 @@ Public Class SessionTests
 
     <Fact>
     Public Sub LogoutThenAnotherUserLogsInWithTheirRights()
-        AddUser(3, "bob", 2, "Bob Ray")
+        AddUser(3, "bob", 3, "Bob Ray")
         Dim admin As frmMain = LogIn("Admin", "Change123")
         Assert.True(admin.mnuAdminOptions.Visible)
         LogOut()
@@ -124,7 +124,7 @@ Public Class SessionTests
             users.btnSave.PerformClick()
             Assert.Contains("User ann activated", dialogs.Texts)
         End Using
-        Assert.Equal("N,S,2," & BTUsers.encryptPwd("pw2"), Scalar("select MyStatus || ',' || ProjectStatus || ',' || RoleId || ',' || Password from tblUserMaster where UserName = 'ann'"))
+        Assert.Equal("N,S,3," & BTUsers.encryptPwd("pw2"), Scalar("select MyStatus || ',' || ProjectStatus || ',' || RoleId || ',' || Password from tblUserMaster where UserName = 'ann'"))
         LogOut()
         LogIn("ann", "pw2", p_frmLogin)
         Assert.Equal({"ALP-1"}, p_frmDefectLog.cmbDefectId.Items.Cast(Of DataRowView)().Select(Function(r) r(0).ToString()).Where(Function(id) id.Contains("-")))
@@ -151,7 +151,7 @@ Public Class SessionTests
         End Using
         Assert.Equal("None,View,Full", Scalar("select group_concat(RolePermission) from RoleFunctions where RoleName = 'Tester' and FunctionId in (2, 7, 8)"))
         Assert.Equal(0L, Scalar("select count(*) from tblRoleMaster where RoleName = 'Viewer'"))
-        AddUser(3, "tom", 3, "")
+        AddUser(3, "tom", 4, "")
         LogOut()
         LogIn("tom", "pw", p_frmLogin)
         Assert.False(p_frmMain.mnuCustomer.Enabled)
@@ -307,5 +307,23 @@ Public Class SessionTests
         Assert.Equal({"frmRegister"}, shown)
         p_frmMain.mnuShowHelp.PerformClick()
         Assert.True(p_frmMain.Visible)
+    End Sub
+
+    ' A new user keeps the role the user master preselects (Guest) and logs in with its rights.
+    <Fact>
+    Public Sub NewUserWithThePreselectedRoleLogsInWithItsRights()
+        LogIn("Admin", "Change123")
+        Using New Dialogs()
+            HandleForms.openForm("Users", p_frmMain, False)
+            p_frmUserMaster.txtUserName.Text = "Gus"
+            p_frmUserMaster.txtLoginName.Text = "gus"
+            p_frmUserMaster.txtPassword.Text = "pw"
+            p_frmUserMaster.txtConfPassword.Text = "pw"
+            p_frmUserMaster.btnSave.PerformClick()
+        End Using
+        Assert.Equal("Guest", Scalar("select RoleName from tblUserMaster join tblRoleMaster using (RoleId) where UserName = 'gus'"))
+        LogOut()
+        Dim main As frmMain = LogIn("gus", "pw", p_frmLogin)
+        Assert.False(main.mnuCustomer.Enabled Or main.mnuUsermanagement.Enabled)
     End Sub
 End Class
