@@ -168,7 +168,8 @@ Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventAr
         Else
             MessageBox.Show("This account is deactivated, contact administrator", _
                             p_Message, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            Application.Exit()
+            ' Closes as the Close button does: after a logout the hidden main window ends the program.
+            Me.Close()
         End If
         If sConnection.CheckUserLog() Then
             MessageBox.Show("Your connection is no longer valid" _
@@ -353,9 +354,10 @@ End Sub
 
 Private Sub frmLogin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
     ' Application.Exit closes this form again; that close must not call it once more. After a
-    ' logout the hidden main window closes first, so that its closing runs as it does on Exit.
+    ' logout the hidden main window closes first, so that its closing runs as it does on Exit;
+    ' answering No there keeps this form open.
     If e.CloseReason = CloseReason.ApplicationExitCall Then Exit Sub
-    If p_frmMain IsNot Nothing Then p_frmMain.Close() Else Application.Exit()
+    If p_frmMain IsNot Nothing Then p_frmMain.Close() : e.Cancel = Not p_frmMain.IsDisposed Else Application.Exit()
 End Sub
 
 End Class

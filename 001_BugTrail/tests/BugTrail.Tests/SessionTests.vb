@@ -309,6 +309,27 @@ Public Class SessionTests
         Assert.True(p_frmMain.Visible)
     End Sub
 
+    ' After a logout, closing the login and a deactivated login both close through the hidden main window: No keeps the login.
+    <Fact>
+    Public Sub LoginAfterLogoutStaysWhenTheMainWindowIsNotClosed()
+        AddUser(3, "dee", 1, "")
+        Scalar("UPDATE tblUserMaster SET MyStatus = 'Y' WHERE UserId = 3")
+        LogIn("Admin", "Change123")
+        LogOut()
+        Dim form As frmLogin = p_frmLogin
+        Dim open As Integer = Application.OpenForms.Count
+        Using dialogs As New Dialogs(DialogResult.No)
+            form.Close()
+            Assert.True(form.Visible)
+            form.txtUserName.Text = "dee"
+            form.txtPassword.Text = "pw"
+            form.btnOk.PerformClick()
+            Assert.Equal({"The application will be closed. Are you sure?", "This account is deactivated, contact administrator", "The application will be closed. Are you sure?"}, dialogs.Texts)
+        End Using
+        Assert.Equal(open, Application.OpenForms.Count)
+        Assert.NotNull(LogIn("Admin", "Change123", form))
+    End Sub
+
     ' A new user keeps the role the user master preselects (Guest) and logs in with its rights.
     <Fact>
     Public Sub NewUserWithThePreselectedRoleLogsInWithItsRights()
