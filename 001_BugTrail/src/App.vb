@@ -373,7 +373,9 @@ Public Class HandleForms
             parent.tlbToolBox.Height = parent.ClientSize.Height - parent.StatusBar1.Height - parent.tlbMain.Height - 4
             If frmChild.Name <> "frmAbout" Then
                 frmChild.Width = parent.ClientSize.Width - parent.tlbToolBox.Width - 3
-                frmChild.Height = parent.tlbToolBox.Height - 1
+                ' One less than the toolbox, from the client size: Mono's ToolBar, once shown, keeps
+                ' the height of its buttons and ignores the Height set above.
+                frmChild.Height = parent.ClientSize.Height - parent.StatusBar1.Height - parent.tlbMain.Height - 5
                 ' The child sits just right of the toolbox, overlapping it by 2 px.
                 ' makeTlbInVisible treats any Left other than 0 as "toolbox in use".
                 frmChild.Left = parent.tlbToolBox.Width - 2

@@ -168,7 +168,17 @@ Partial Public Class frmMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' The children are fitted again to the new size (the defect log opens before the window is
+    ''' maximized): at Left 0 as PositionForm does, beside the toolbox to makeTlbVisible's height.
+    ''' frmAbout keeps its size.
+    ''' </summary>
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+        For Each child As Form In Me.MdiChildren
+            If child.Name <> "frmAbout" Then
+                If child.Left = 0 Then PositionForm(child, Me) Else child.Height = Me.ClientSize.Height - Me.StatusBar1.Height - Me.tlbMain.Height - 5
+            End If
+        Next
         If Not Me.ActiveMdiChild Is Nothing Then Me.ActiveMdiChild.Activate()
     End Sub
 

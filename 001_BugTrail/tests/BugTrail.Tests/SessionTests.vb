@@ -347,4 +347,17 @@ Public Class SessionTests
         Dim main As frmMain = LogIn("gus", "pw", p_frmLogin)
         Assert.False(main.mnuCustomer.Enabled Or main.mnuUsermanagement.Enabled)
     End Sub
+
+    ' The children fill the height between the tool bar and the status bar: a master opened once the
+    ' toolbox has been shown too, and all of them again when the main window grows.
+    <Fact>
+    Public Sub ChildWindowsTakeTheMainWindowsHeight()
+        LogIn("Admin", "Change123")
+        p_frmMain.mnuCustomer.PerformClick()
+        p_frmMain.mnuProject.PerformClick()
+        Dim free As Func(Of Integer) = Function() p_frmMain.ClientSize.Height - p_frmMain.StatusBar1.Height - p_frmMain.tlbMain.Height
+        Assert.Equal(free() - 5, p_frmProject.Height)
+        p_frmMain.Height += 100
+        Assert.Equal({free() - 6, free() - 5}, {p_frmDefectLog.Height, p_frmCustomer.Height})
+    End Sub
 End Class
