@@ -8,7 +8,7 @@ Public Class frmDefectlog
     Private blnNewProjects As Boolean
     Private blnNewModules As Boolean
     Private blnNewPrograms As Boolean
-    Private blnFormDeactivated As Boolean
+    Friend blnFormDeactivated As Boolean
     Private blnFormLoaded As Boolean
     Private x, y As Integer
     Private pId As String
@@ -104,7 +104,7 @@ Public Class frmDefectlog
         p_frmDefectLog = Nothing
     End Sub
 
-    Private Sub frmDefectlog_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Friend Sub frmDefectlog_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' Lookup lists, defect ids and projects are reloaded only after the form has lost focus
         ' and regained it.

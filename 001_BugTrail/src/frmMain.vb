@@ -155,6 +155,9 @@ Partial Public Class frmMain
         'Hides the other masters toolbar options
         Me.pnlOtherMasters.Visible = False
 
+        ' Mono raises Activated only when a child is first shown, not when it comes back to the
+        ' front (Windows raises it first, which clears the flag): the defect log gets it here.
+        If TypeOf Me.ActiveMdiChild Is frmDefectlog AndAlso p_frmDefectLog.blnFormDeactivated Then p_frmDefectLog.frmDefectlog_Activated(Me, e)
     End Sub
 
     Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs)

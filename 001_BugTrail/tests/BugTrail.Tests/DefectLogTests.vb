@@ -290,4 +290,32 @@ Public Class DefectLogTests
             main.Dispose()
         End Using
     End Sub
+
+    ' A status and a type added in the masters and a new status order reach the defect log when
+    ' frmMain brings it back: the type is listed and a new defect gets the new first status.
+    <Fact>
+    Public Sub ListsChangedInTheMastersReachTheDefectLog()
+        Seed()
+        Using dialogs As New Dialogs(DialogResult.OK, Once(Sub(f)
+                                                               Dim order As frmEditStatusOrder = CType(f, frmEditStatusOrder)
+                                                               order.lstStatus.SelectedIndex = 2
+                                                               order.btnUp.PerformClick()
+                                                               order.btnUp.PerformClick()
+                                                               order.btnSave.PerformClick()
+                                                               order.btnClose.PerformClick()
+                                                           End Sub))
+            Dim main As frmMain = Open(dialogs)
+            main.mnuDStatus.PerformClick()
+            p_frmDefectStatus.txtNewValue.Text = "New"
+            p_frmDefectStatus.btnSave.PerformClick()
+            p_frmDefectStatus.btnEditOrder.PerformClick()
+            main.mnuDTypes.PerformClick()
+            p_frmOtherMasters.txtNewValue.Text = "Crash"
+            p_frmOtherMasters.btnSave.PerformClick()
+            main.mnuDefectlog.PerformClick()
+            Assert.NotEqual(-1, p_frmDefectLog.cmbDefecttype.FindStringExact("Crash"))
+            Assert.Equal("New", p_frmDefectLog.lblDStatus.Text)
+            main.Dispose()
+        End Using
+    End Sub
 End Class
