@@ -11,6 +11,12 @@ Public Class DataGridNoActiveCellColumn
     ''' Starts at 0, so the first call unselects row 0 before selecting the entered row.
     ''' </summary>
     Private SelectedRow As Integer
+    ''' <summary>
+    ''' The rows the selection was made in. Mono's DataGrid keeps its selected row numbers when it
+    ''' gets a new DataSource (Windows drops them), and its next click throws if there are fewer rows
+    ''' now. The forms clear the table styles first, so the selection is dropped then.
+    ''' </summary>
+    Private SelectedIn As CurrencyManager
 
 
     ''' <summary>
@@ -23,6 +29,19 @@ Public Class DataGridNoActiveCellColumn
         End If
         SelectedRow = rowNum
         Me.DataGridTableStyle.DataGrid.Select(SelectedRow)
+        If SelectedIn Is Nothing Then AddHandler Me.DataGridTableStyle.DataGrid.TableStyles.CollectionChanged, AddressOf DropSelection
+        SelectedIn = source
+    End Sub
+
+    ''' <summary>
+    ''' Once this column's table style is gone from the grid, the old rows are refreshed, which makes
+    ''' the grid unselect all of them while they still exist.
+    ''' </summary>
+    Private Sub DropSelection(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+        If Not CType(sender, GridTableStylesCollection).Contains(Me.DataGridTableStyle) Then
+            RemoveHandler CType(sender, GridTableStylesCollection).CollectionChanged, AddressOf DropSelection
+            SelectedIn.Refresh()
+        End If
     End Sub
 End Class
 
