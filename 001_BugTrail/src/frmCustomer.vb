@@ -117,7 +117,11 @@ Public Class frmCustomer
                     drNewRow = tblSelContacts.NewRow()
                     Dim myRow() As DataRow = tblContacts.Select("contact='" & cmbContact.Text & "'")
                     drNewRow("contact") = myRow(0)("contact")
+                    ' A Mono DataGrid that gets the first row of its bound table no longer moves its
+                    ' current row on clicks, so rows are added unbound, as in GetCustomerContacts.
+                    dtgContacts.DataSource = Nothing
                     tblSelContacts.Rows.Add(drNewRow)
+                    dtgContacts.DataSource = tblSelContacts
                 Else
                     MessageBox.Show(cmbContact.Text & " is already attached to " & txtCustomer.Text.Trim, p_Message)
                 End If
@@ -231,6 +235,7 @@ Public Class frmCustomer
     Private Sub GetCustomerContacts()
         Dim sSql As String = "select Contact,Phone,Email from CustContacts where CustomerId=" & CustomerId.ToString
         Dim iLoop As Integer
+        dtgContacts.DataSource = Nothing
         If Not tblSelContacts Is Nothing Then
             tblSelContacts.Clear()
         End If
