@@ -813,6 +813,7 @@ Public Class frmDefectlog
                 If strRegStatus <> "asRegistered" Then
                     Dim frmR As New frmRegister
                     frmR.ShowDialog()
+                    frmR.Dispose()
                     strRegStatus = regStatus
                 End If
 

@@ -21,6 +21,8 @@ Private Sub frmLogin_Load(ByVal sender As Object, ByVal e As System.EventArgs) H
     dbType = db.sqlLite
     Dim objRegister As New frmRegister
     objRegister.ShowDialog()
+    ' Left undisposed, Mono disposes the dialog on the finalizer thread, which ends the program.
+    objRegister.Dispose()
     Dim regStat As String = regStatus
 
     If regStat = "asTrialExpired" Then

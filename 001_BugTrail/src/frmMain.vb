@@ -329,6 +329,7 @@ Partial Public Class frmMain
         If regStat <> "asRegistered" Then
             Dim frmRegistration As New frmRegister
             frmRegistration.ShowDialog()
+            frmRegistration.Dispose()
         Else
             Dim frmReg As New BugTrailRegistration
             frmReg.ShowDialog()
