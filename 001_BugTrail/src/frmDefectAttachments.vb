@@ -101,10 +101,9 @@ Public Class frmDefectAttachments
                 sAttachFName = strFPath & strDefId & "_" & sAttachFName
                 If System.IO.File.Exists(sAttachFName) = True Then 'get the file in the attachment folder
                     Try
-                        ' Opens the copy with the program registered for its extension. Only
-                        ' IOException is caught here.
+                        ' Opens the copy with the program registered for its extension.
                         Process.Start(sAttachFName)
-                    Catch oException As System.IO.IOException
+                    Catch oException As Exception
                         MessageBox.Show(oException.Message, p_Message)
                     End Try
                 Else

@@ -2221,7 +2221,7 @@ Public Class frmDefectlog
                     Try
                         ' Opens the file with the program registered for its type.
                         System.Diagnostics.Process.Start(strImgFilePath)
-                    Catch excp As IO.IOException
+                    Catch excp As Exception
                         MessageBox.Show(excp.Message, p_Message)
                     End Try
                 Else

@@ -318,4 +318,28 @@ Public Class DefectLogTests
             main.Dispose()
         End Using
     End Sub
+
+    ' Opening a screenshot or an attachment with another program fails on Mono: both double-click
+    ' handlers report the error themselves, so the picture and the list take the next click as a click.
+    <Fact>
+    Public Sub OpeningScreenshotOrAttachmentReportsTheError()
+        Seed()
+        Dim notes As String = Path.Combine(Folder, "notes.txt")
+        Using dialogs As New Dialogs(DialogResult.OK, Chooser(Picture("blue.png", Drawing.Color.Blue), notes))
+            File.WriteAllText(notes, "log lines")
+            Dim main As frmMain = Open(dialogs)
+            Dim onDoubleClick As MethodInfo = GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Menu(p_frmDefectLog, 1)
+            onDoubleClick.Invoke(p_frmDefectLog.picSnapshot, {EventArgs.Empty})
+            Dim att As New frmDefectAttachments With {.strDefId = p_frmDefectLog.cmbDefectId.Text}
+            att.Show()
+            att.btnAttach.PerformClick()
+            att.lstAttachments.SelectedIndex = 0
+            onDoubleClick.Invoke(att.lstAttachments, {EventArgs.Empty})
+            att.btnClose.PerformClick()
+            Assert.Equal({"Access denied", "Successfully attached the file to the defect", "Access denied"}, dialogs.Texts)
+            main.Dispose()
+        End Using
+    End Sub
+
 End Class
