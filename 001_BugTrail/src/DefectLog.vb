@@ -966,13 +966,17 @@ Public Class DefectLog
         If objCn.State = ConnectionState.Broken OrElse objCn.State = ConnectionState.Closed Then
             Return False
         End If
-        ' The log row is deleted first, and image rows are deleted only if that row existed.
+        ' The log row is deleted first, and system information and image rows are deleted only if
+        ' that row existed.
         ' Returns True when there were no images or all were removed. Returns False when the
         ' defect was not found. These commands run without a transaction.
         sqlCmd = sConnection.Open_Command("Delete from tblDefectLog where DefectId=@DefectId", objCn)
         addParameter(sqlCmd, "@DefectId", defID)
         iCnt = sqlCmd.ExecuteNonQuery()
         If iCnt > 0 Then
+            sqlCmd = sConnection.Open_Command("Delete from tblDefectSysInformation where DefectId=@DefectId", objCn)
+            addParameter(sqlCmd, "@DefectId", defID)
+            sqlCmd.ExecuteNonQuery()
             sqlCmd = Nothing
             sqlCmd = sConnection.Open_Command("Select count(*) from tblDLImageDt where DefectId = @DefectId", objCn)
             addParameter(sqlCmd, "@DefectId", defID)

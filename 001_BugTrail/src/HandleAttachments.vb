@@ -146,6 +146,8 @@ Public Class HandleAttachments
                         MessageBox.Show(ex.Message & vbCrLf & ex.Source, p_Message)
                     End Try
                 Next
+                ' The files' contents go first, as their delete takes the names from the 'Del' rows.
+                excuteCommand("Delete from tblDFiles where exists (Select * from tblDAttachments as b where b.DefectId = tblDFiles.DefectId and b.sFileName = tblDFiles.sFileName and b.sFileStatus = 'Del')")
                 strDeleteRecordsSQL = "Delete from tblDAttachments Where sFileStatus = 'Del'"
                 excuteCommand(strDeleteRecordsSQL)
             End If

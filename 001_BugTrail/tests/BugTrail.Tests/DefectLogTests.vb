@@ -342,4 +342,36 @@ Public Class DefectLogTests
         End Using
     End Sub
 
+    ' Deleting the highest defect takes its attachments' contents and system information along, so
+    ' the next new defect, which gets the same id, holds only its own.
+    <Fact>
+    Public Sub NewDefectOnADeletedIdHasOnlyItsOwnRows()
+        Seed()
+        Scalar("update tblSInformation set Status = 'Y' where Name = 'Win32_OperatingSystem'")
+        Dim notes As String = Path.Combine(Folder, "notes.txt")
+        Using dialogs As New Dialogs(DialogResult.Yes, Chooser(notes, notes))
+            Directory.CreateDirectory(Folder)
+            File.WriteAllText(notes, "old lines")
+            Dim main As frmMain = Open(dialogs)
+            Dim f As frmDefectlog = p_frmDefectLog
+            Dim att As New frmDefectAttachments With {.strDefId = f.cmbDefectId.Text}
+            att.Show()
+            att.btnAttach.PerformClick()
+            att.btnClose.PerformClick()
+            f.txtRemarks.Text = "old"
+            f.btnSave.PerformClick()
+            Pick(f.cmbDefectId, "PRJ.00001")
+            Press(main.tlbMain, main.Delete)
+            Assert.Equal(0L, Scalar("select count(*) from tblDefectSysInformation"))
+            File.WriteAllText(notes, "new lines")
+            att = New frmDefectAttachments With {.strDefId = f.cmbDefectId.Text}
+            att.Show()
+            att.btnAttach.PerformClick()
+            att.btnClose.PerformClick()
+            f.txtRemarks.Text = "new"
+            f.btnSave.PerformClick()
+            Assert.Equal("new|new lines", Scalar("select (select Remarks from tblDefectLog) || '|' || group_concat(cast(sFile as text)) from tblDFiles where DefectId = 'PRJ.00001'"))
+            main.Dispose()
+        End Using
+    End Sub
 End Class
