@@ -81,6 +81,8 @@ Public Class frmProject
         Dim drTemp As DataRow
         drTemp = dtSelContacts.NewRow
         drTemp.Item("contact") = cmbContact.Text
+        ' Unbound while the row is added, as in frmCustomer: a Mono DataGrid bound to an empty table shows no added row.
+        dtgContacts.DataSource = Nothing
         dtSelContacts.Rows.Add(drTemp)
         cmbContact.Focus()
         dtgContacts.DataSource = dtSelContacts
