@@ -82,8 +82,8 @@ Public Class HandleForms
                     If p_frmCustomer Is Nothing Then
                         p_frmCustomer = New frmCustomer()
                         p_frmCustomer.MdiParent = parent
-                        ' Sizing and toolbox visibility are set before Show, so the window first
-                        ' appears at its final size.
+                        ' Sizing (on Load) and toolbox visibility are set before Show, so the window
+                        ' first appears at its final size.
                         makeTlbVisible(True, parent, p_frmCustomer)
                         p_frmCustomer.Show()
                     Else
@@ -391,13 +391,9 @@ Public Class HandleForms
             ' 4 px. For example, client 700, status bar 22 and toolbar 42 give a height of 632.
             parent.tlbToolBox.Height = parent.ClientSize.Height - parent.StatusBar1.Height - parent.tlbMain.Height - 4
             If frmChild.Name <> "frmAbout" Then
-                frmChild.Width = parent.ClientSize.Width - parent.tlbToolBox.Width - 3
-                ' One less than the toolbox, from the client size: Mono's ToolBar, once shown, keeps
-                ' the height of its buttons and ignores the Height set above.
-                frmChild.Height = parent.ClientSize.Height - parent.StatusBar1.Height - parent.tlbMain.Height - 5
-                ' The child sits just right of the toolbox, overlapping it by 2 px.
-                ' makeTlbInVisible treats any Left other than 0 as "toolbox in use".
-                frmChild.Left = parent.tlbToolBox.Width - 2
+                ' Fitted on Load: Mono scales a form whose font measures other than its
+                ' AutoScaleBaseSize there, sizes set before Show included.
+                AddHandler frmChild.Load, AddressOf fitBesideToolBox
             Else
                 frmChild.Left = parent.tlbToolBox.Width - 2
             End If
@@ -405,6 +401,23 @@ Public Class HandleForms
         Else
             parent.tlbToolBox.Visible = False
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Sizes a child of p_frmMain beside the toolbox and centres its group box in it again.
+    ''' </summary>
+    Public Shared Sub fitBesideToolBox(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim frmChild As Form = CType(sender, Form)
+        frmChild.Width = p_frmMain.ClientSize.Width - p_frmMain.tlbToolBox.Width - 3
+        ' One less than the toolbox, from the client size: Mono's ToolBar, once shown, keeps
+        ' the height of its buttons and ignores the Height makeTlbVisible sets.
+        frmChild.Height = p_frmMain.ClientSize.Height - p_frmMain.StatusBar1.Height - p_frmMain.tlbMain.Height - 5
+        ' The child sits just right of the toolbox, overlapping it by 2 px.
+        ' makeTlbInVisible treats any Left other than 0 as "toolbox in use".
+        frmChild.Left = p_frmMain.tlbToolBox.Width - 2
+        For Each ctl As Control In frmChild.Controls
+            If TypeOf ctl Is GroupBox Then setGBToForm(frmChild, CType(ctl, GroupBox))
+        Next
     End Sub
 
     ''' <summary>

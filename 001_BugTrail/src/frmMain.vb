@@ -173,13 +173,13 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' The children are fitted again to the new size (the defect log opens before the window is
-    ''' maximized): at Left 0 as PositionForm does, beside the toolbox to makeTlbVisible's height.
+    ''' maximized): at Left 0 as PositionForm does, beside the toolbox as fitBesideToolBox does.
     ''' frmAbout keeps its size.
     ''' </summary>
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         For Each child As Form In Me.MdiChildren
             If child.Name <> "frmAbout" Then
-                If child.Left = 0 Then PositionForm(child, Me) Else child.Height = Me.ClientSize.Height - Me.StatusBar1.Height - Me.tlbMain.Height - 5
+                If child.Left = 0 Then PositionForm(child, Me) Else fitBesideToolBox(child, e)
             End If
         Next
         If Not Me.ActiveMdiChild Is Nothing Then Me.ActiveMdiChild.Activate()

@@ -349,15 +349,17 @@ Public Class SessionTests
     End Sub
 
     ' The children fill the height between the tool bar and the status bar: a master opened once the
-    ' toolbox has been shown too, and all of them again when the main window grows.
+    ' toolbox has been shown too, and all of them again when the main window changes size. A master
+    ' fills the width right of the toolbox (Mono scales it when it loads), its group box centred.
     <Fact>
     Public Sub ChildWindowsTakeTheMainWindowsHeight()
         LogIn("Admin", "Change123")
         p_frmMain.mnuCustomer.PerformClick()
         p_frmMain.mnuProject.PerformClick()
         Dim free As Func(Of Integer) = Function() p_frmMain.ClientSize.Height - p_frmMain.StatusBar1.Height - p_frmMain.tlbMain.Height
-        Assert.Equal(free() - 5, p_frmProject.Height)
-        p_frmMain.Height += 100
-        Assert.Equal({free() - 6, free() - 5}, {p_frmDefectLog.Height, p_frmCustomer.Height})
+        Dim wide As Func(Of Integer) = Function() p_frmMain.ClientSize.Width - p_frmMain.tlbToolBox.Width - 3
+        Assert.Equal({free() - 5, wide(), p_frmMain.tlbToolBox.Width - 2}, {p_frmProject.Height, p_frmProject.Width, p_frmProject.Left})
+        p_frmMain.Size += New System.Drawing.Size(-100, 100)
+        Assert.Equal({free() - 6, free() - 5, wide(), (wide() - p_frmCustomer.gbCustomer.Width) \ 2}, {p_frmDefectLog.Height, p_frmCustomer.Height, p_frmCustomer.Width, p_frmCustomer.gbCustomer.Left})
     End Sub
 End Class
