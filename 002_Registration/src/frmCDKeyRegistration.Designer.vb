@@ -108,7 +108,8 @@ Partial Public Class frmCDKeyRegistration
         Me.bttExit.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.bttExit.Location = New System.Drawing.Point(333, 163)
         Me.bttExit.Name = "bttExit"
-        Me.bttExit.Size = New System.Drawing.Size(72, 24)
+        ' 25 high, not 24: Mono draws no caption on a button whose text does not fit whole.
+        Me.bttExit.Size = New System.Drawing.Size(72, 25)
         Me.bttExit.TabIndex = 6
         Me.bttExit.Text = "&Close"
         Me.bttExit.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -118,7 +119,7 @@ Partial Public Class frmCDKeyRegistration
         Me.bttNext.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.bttNext.Location = New System.Drawing.Point(257, 163)
         Me.bttNext.Name = "bttNext"
-        Me.bttNext.Size = New System.Drawing.Size(72, 24)
+        Me.bttNext.Size = New System.Drawing.Size(72, 25)
         Me.bttNext.TabIndex = 5
         Me.bttNext.Text = "&Ok"
         Me.bttNext.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -128,7 +129,7 @@ Partial Public Class frmCDKeyRegistration
         Me.bttHelp.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.bttHelp.Location = New System.Drawing.Point(13, 163)
         Me.bttHelp.Name = "bttHelp"
-        Me.bttHelp.Size = New System.Drawing.Size(51, 24)
+        Me.bttHelp.Size = New System.Drawing.Size(51, 25)
         Me.bttHelp.TabIndex = 7
         Me.bttHelp.Text = "Help"
         Me.bttHelp.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -176,7 +177,6 @@ Partial Public Class frmCDKeyRegistration
         'frmCDKeyRegistration
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 16)
-        Me.ClientSize = New System.Drawing.Size(418, 200)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.llbDorlefen)
@@ -195,6 +195,8 @@ Partial Public Class frmCDKeyRegistration
         Me.Name = "frmCDKeyRegistration"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Bug Trail Registration"
+        ' Set last: Mono keeps the window size worked out here, and only now is the title bar (ControlBox, Text) known.
+        Me.ClientSize = New System.Drawing.Size(418, 200)
         Me.ResumeLayout(False)
 
     End Sub

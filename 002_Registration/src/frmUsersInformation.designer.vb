@@ -212,7 +212,8 @@ Partial Class frmUsersInformation
         Me.bttExit.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.bttExit.Location = New System.Drawing.Point(314, 378)
         Me.bttExit.Name = "bttExit"
-        Me.bttExit.Size = New System.Drawing.Size(72, 24)
+        ' 25 high, not 24: Mono draws no caption on a button whose text does not fit whole.
+        Me.bttExit.Size = New System.Drawing.Size(72, 25)
         Me.bttExit.TabIndex = 14
         Me.bttExit.Text = "E&xit"
         '
@@ -221,7 +222,7 @@ Partial Class frmUsersInformation
         Me.bttNext.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.bttNext.Location = New System.Drawing.Point(238, 378)
         Me.bttNext.Name = "bttNext"
-        Me.bttNext.Size = New System.Drawing.Size(72, 24)
+        Me.bttNext.Size = New System.Drawing.Size(72, 25)
         Me.bttNext.TabIndex = 12
         Me.bttNext.Text = "&Next"
         '
@@ -230,7 +231,7 @@ Partial Class frmUsersInformation
         Me.bttHelp.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.bttHelp.Location = New System.Drawing.Point(13, 378)
         Me.bttHelp.Name = "bttHelp"
-        Me.bttHelp.Size = New System.Drawing.Size(51, 24)
+        Me.bttHelp.Size = New System.Drawing.Size(51, 25)
         Me.bttHelp.TabIndex = 15
         Me.bttHelp.Text = "&Help"
         '
@@ -281,7 +282,7 @@ Partial Class frmUsersInformation
         Me.bttBack.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.bttBack.Location = New System.Drawing.Point(161, 378)
         Me.bttBack.Name = "bttBack"
-        Me.bttBack.Size = New System.Drawing.Size(72, 24)
+        Me.bttBack.Size = New System.Drawing.Size(72, 25)
         Me.bttBack.TabIndex = 13
         Me.bttBack.Text = "&Back"
         '
@@ -389,7 +390,6 @@ Partial Class frmUsersInformation
         'frmUsersInformation
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 16)
-        Me.ClientSize = New System.Drawing.Size(394, 408)
         Me.ControlBox = False
         Me.Controls.Add(Me.txtZip)
         Me.Controls.Add(Me.Label4)
@@ -427,6 +427,8 @@ Partial Class frmUsersInformation
         Me.Name = "frmUsersInformation"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Attachmail Registration"
+        ' Set last: Mono keeps the window size worked out here, and only now is the title bar (ControlBox, Text) known.
+        Me.ClientSize = New System.Drawing.Size(394, 408)
         Me.ResumeLayout(False)
 
     End Sub
