@@ -2,6 +2,11 @@
 Module Program
     <System.STAThread()>
     Public Sub Main()
-        System.Console.WriteLine("Registered: " & New Registration.clsActAddOn().validRegister(False))
+        ' Mono ends the program on an error a handler leaves unhandled: report it instead, as BugTrail's Main does.
+        AddHandler Application.ThreadException, Sub(s, ev) MessageBox.Show(ev.Exception.Message, "Bug Trail Registration")
+        Dim registered As Boolean = New Registration.clsActAddOn().validRegister(False)
+        ' Not registered: the user information dialog, opened as the library opens it, leads on to activation.
+        If Not registered Then frm2 = New frmUsersInformation : frm2.ShowDialog()
+        System.Console.WriteLine("Registered: " & registered)
     End Sub
 End Module

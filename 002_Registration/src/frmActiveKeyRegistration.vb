@@ -393,8 +393,10 @@ Public Class frmActiveKeyRegistration
         If (bttOBack.Enabled.ToString = "True" And bttFBack.Enabled.ToString = "True") Then
             setRegSettingsBackAndClr()
         End If
-        frm1.Dispose()
-        frm2.Dispose()
+        If Not frm1 Is Nothing Then frm1.Dispose()
+        ' Hidden, not disposed: on Mono the ShowDialog of frm2, still running under this form, never returns
+        ' once its form is disposed (and Close is ignored while this form disables it).
+        frm2.Hide()
         frm3.Close() : frm3.Dispose()
     End Sub
     Private Sub bttHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bttHelp.Click

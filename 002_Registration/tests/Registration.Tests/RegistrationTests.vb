@@ -65,6 +65,7 @@ Public Class RegistrationTests
         Paste(k, BadKey)
         Ui.Run(Sub() k.bttNext.PerformClick())
         Dim u As New frmUsersInformation()
+        frm2 = u ' as the library's own code opens it
         u.Show()
         Dim messages As List(Of String) = Ui.Run(Sub() u.bttNext.PerformClick())
         u.txtName.Text = "Ann" : u.txtCompany.Text = "Firm" : u.txtAddress1.Text = "Road 1" : u.txtPhone.Text = "123"
@@ -76,6 +77,7 @@ Public Class RegistrationTests
         u.txtEMail.Text = "ann@example.com"
         Dim results As New List(Of String)
         For Each online As Boolean In New Boolean() {True, False}
+            u.Show() ' the activation form hides frm2
             u.rbOnLineRegistration.Checked = online
             u.rbActivationKey.Checked = Not online
             Ui.Run(Sub() u.bttNext.PerformClick(),
@@ -89,6 +91,26 @@ Public Class RegistrationTests
         Next
         Assert.StartsWith("Failed to Register.", results(0))
         Assert.StartsWith("The activation key file you have supplied is an invalid file.", results(1))
+    End Sub
+
+    <Fact>
+    Public Sub UserInformationNextOpensActivationWhoseCloseEndsBoth()
+        Registry.LocalMachine.CreateSubKey("SOFTWARE\ACT").SetValue("SerialNumberWORKGROUP", "ACT12-34567-89")
+        frm1 = Nothing ' the CD key dialog was not shown first
+        frm2 = New frmUsersInformation()
+        Dim shown As New List(Of String)
+        Ui.Run(Sub() frm2.ShowDialog(),
+               Sub(f)
+                   Dim u As frmUsersInformation = DirectCast(f, frmUsersInformation)
+                   u.txtName.Text = "Ann" : u.txtCompany.Text = "Firm" : u.txtAddress1.Text = "Road 1" : u.txtPhone.Text = "123" : u.txtEMail.Text = "ann@example.com"
+                   u.txtLastName.Text = "Lee" : u.txtCity.Text = "Town" : u.txtState.Text = "State" : u.txtZip.Text = "12345"
+                   Ui.Run(Sub() u.bttNext.PerformClick(),
+                          Sub(a)
+                              shown.Add(a.Name)
+                              DirectCast(a, frmActiveKeyRegistration).bttClose.PerformClick()
+                          End Sub)
+               End Sub)
+        Assert.Equal(New String() {"frmActiveKeyRegistration"}, shown)
     End Sub
 
     <Fact>
