@@ -137,7 +137,11 @@ Public Class frmCustomer
     End Sub
     Private Sub btnDeletecontact_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeletecontact.Click
         If tblSelContacts.Rows.Count > 0 Then
-            tblSelContacts.Rows.Remove(tblSelContacts.Rows(dtgContacts.CurrentRowIndex))
+            Dim drRow As DataRow = tblSelContacts.Rows(dtgContacts.CurrentRowIndex)
+            ' Unbound while the row goes, as on adding: a bound Mono DataGrid kept the removed row's number.
+            dtgContacts.DataSource = Nothing
+            tblSelContacts.Rows.Remove(drRow)
+            dtgContacts.DataSource = tblSelContacts
         End If
     End Sub
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click

@@ -90,7 +90,11 @@ Public Class frmProject
 
     Private Sub btnDeletecontact_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeletecontact.Click
         If Not dtgContacts.CurrentRowIndex = -1 Then
-            dtSelContacts.Rows.Remove(dtSelContacts.Rows(dtgContacts.CurrentRowIndex))
+            Dim drRow As DataRow = dtSelContacts.Rows(dtgContacts.CurrentRowIndex)
+            ' Unbound while the row goes, as on adding: a bound Mono DataGrid kept the removed row's number.
+            dtgContacts.DataSource = Nothing
+            dtSelContacts.Rows.Remove(drRow)
+            dtgContacts.DataSource = dtSelContacts
         End If
     End Sub
 

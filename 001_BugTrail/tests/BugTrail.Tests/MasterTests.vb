@@ -41,6 +41,32 @@ Public Class MasterTests
         End Using
     End Sub
 
+    ' "-" removes the clicked contact, and the grid's rows can be clicked after it (Mono's grid threw).
+    <Fact>
+    Public Sub CustomerContactIsRemovedAndTheGridClickedAfter()
+        FreshDatabase()
+        Scalar("insert into tblContacts values (1, 'Ann', '', '', '', 'N'), (2, 'Bob', '', '', '', 'N'), (3, 'Cara', '', '', '', 'N')")
+        Using dialogs As New Dialogs()
+            Dim main As frmMain = Login("Admin", "Change123", dialogs)
+            main.mnuCustomer.PerformClick()
+            Dim f As frmCustomer = p_frmCustomer
+            f.txtCustomer.Text = "Acme"
+            For Each contact As String In {"Ann", "Bob", "Cara"}
+                Pick(f.cmbContact, contact)
+                f.btnAddContact.PerformClick()
+            Next
+            ClickRow(f.dtgContacts, 2)
+            f.btnDeletecontact.PerformClick()
+            For Each row As Integer In {0, 1, 0}
+                ClickRow(f.dtgContacts, row)
+            Next
+            f.btnDeletecontact.PerformClick()
+            f.btnSave.PerformClick()
+            Assert.Equal("Bob", Scalar("select group_concat(Contact) from CustContacts"))
+            main.Dispose()
+        End Using
+    End Sub
+
     ' A statement failing inside the save's transaction must not leave the database locked.
     <Fact>
     Public Sub FailedCustomerSaveLeavesTheDatabaseWritable()

@@ -207,14 +207,10 @@ Public Class ReportTests
         Using dialogs As New Dialogs()
             Dim main As frmMain = Login(dialogs)
             Dim f As frmDocument = DefectList(main)
-            Dim click As Action(Of Integer) = Sub(row)
-                                                  Dim cell As Rectangle = f.DataGrid1.GetCellBounds(row, 1)
-                                                  GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGrid1, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
-                                              End Sub
-            click(2)
+            ClickRow(f.DataGrid1, 2)
             f.txtSearchString.Text = "INBOX"
             f.btnSearch.PerformClick()
-            click(0)
+            ClickRow(f.DataGrid1, 0)
             Assert.True(f.DataGrid1.IsSelected(0))
             main.Dispose()
         End Using

@@ -50,6 +50,12 @@ Public Module TestSupport
         GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(button)})
     End Sub
 
+    ' Presses the mouse on a grid's row, as a click on it does.
+    Public Sub ClickRow(ByVal grid As DataGrid, ByVal row As Integer)
+        Dim cell As Drawing.Rectangle = grid.GetCellBounds(row, 0)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
+    End Sub
+
     Public Sub Pick(ByVal combo As ComboBox, ByVal text As String)
         combo.SelectedIndex = combo.FindStringExact(text)
     End Sub
