@@ -6,7 +6,11 @@ Module Program
         AddHandler Application.ThreadException, Sub(s, ev) MessageBox.Show(ev.Exception.Message, "Bug Trail Registration")
         Dim registered As Boolean = New Registration.clsActAddOn().validRegister(False)
         ' Not registered: the user information dialog, opened as the library opens it, leads on to activation.
-        If Not registered Then frm2 = New frmUsersInformation : frm2.ShowDialog()
+        If Not registered Then
+            Dim info As New frmUsersInformation
+            ' Disposed here: after the activation form's Back, frm2 is another form.
+            frm2 = info : info.ShowDialog() : info.Dispose()
+        End If
         System.Console.WriteLine("Registered: " & registered)
     End Sub
 End Module

@@ -368,11 +368,14 @@ Public Class frmActiveKeyRegistration
         bForwardBack = True
         frm2 = New frmUsersInformation
         frm2.ShowDialog()
+        ' The flow has ended in the form opened here; this form, hidden by it, is not left for Mono's finalizer.
+        Me.Dispose()
     End Sub
     Private Sub bttFBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bttFBack.Click
         bForwardBack = True
         frm2 = New frmUsersInformation
         frm2.ShowDialog()
+        Me.Dispose()
     End Sub
     Private Sub btPopUp_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPopUp.Click
         Dim fileBrowser As OpenFileDialog

@@ -208,6 +208,7 @@ Public Class frmUsersInformation
 
     Private Sub bttExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bttExit.Click
         setRegSettingsBackAndClr()
+        If Not frm1 Is Nothing Then frm1.Dispose()
         frm2.Close()
         frm2.Dispose()
     End Sub

@@ -94,23 +94,36 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
-    Public Sub UserInformationNextOpensActivationWhoseCloseEndsBoth()
+    Public Sub UserInformationNextOpensActivationWhoseCloseOrBackEndsTheFlow()
         Registry.LocalMachine.CreateSubKey("SOFTWARE\ACT").SetValue("SerialNumberWORKGROUP", "ACT12-34567-89")
         frm1 = Nothing ' the CD key dialog was not shown first
-        frm2 = New frmUsersInformation()
-        Dim shown As New List(Of String)
-        Ui.Run(Sub() frm2.ShowDialog(),
-               Sub(f)
-                   Dim u As frmUsersInformation = DirectCast(f, frmUsersInformation)
-                   u.txtName.Text = "Ann" : u.txtCompany.Text = "Firm" : u.txtAddress1.Text = "Road 1" : u.txtPhone.Text = "123" : u.txtEMail.Text = "ann@example.com"
-                   u.txtLastName.Text = "Lee" : u.txtCity.Text = "Town" : u.txtState.Text = "State" : u.txtZip.Text = "12345"
-                   Ui.Run(Sub() u.bttNext.PerformClick(),
-                          Sub(a)
-                              shown.Add(a.Name)
-                              DirectCast(a, frmActiveKeyRegistration).bttClose.PerformClick()
-                          End Sub)
-               End Sub)
-        Assert.Equal(New String() {"frmActiveKeyRegistration"}, shown)
+        Dim shown As New List(Of Form)
+        For Each back As Boolean In New Boolean() {False, True}
+            frm2 = New frmUsersInformation()
+            Ui.Run(Sub() frm2.ShowDialog(),
+                   Sub(f)
+                       Dim u As frmUsersInformation = DirectCast(f, frmUsersInformation)
+                       u.txtName.Text = "Ann" : u.txtCompany.Text = "Firm" : u.txtAddress1.Text = "Road 1" : u.txtPhone.Text = "123" : u.txtEMail.Text = "ann@example.com"
+                       u.txtLastName.Text = "Lee" : u.txtCity.Text = "Town" : u.txtState.Text = "State" : u.txtZip.Text = "12345"
+                       Ui.Run(Sub() u.bttNext.PerformClick(),
+                              Sub(a)
+                                  shown.Add(a)
+                                  Dim activation As frmActiveKeyRegistration = DirectCast(a, frmActiveKeyRegistration)
+                                  If Not back Then activation.bttClose.PerformClick() : Return
+                                  ' Back opens a new user information form, whose Exit ends the flow. (The activation
+                                  ' form's Activated, which hides frm2, is not raised with no window manager.)
+                                  u.Hide()
+                                  Ui.Run(Sub() activation.bttOBack.PerformClick(),
+                                         Sub(b)
+                                             shown.Add(b)
+                                             DirectCast(b, frmUsersInformation).bttExit.PerformClick()
+                                         End Sub)
+                              End Sub)
+                   End Sub)
+        Next
+        Assert.Equal(New String() {"frmActiveKeyRegistration", "frmActiveKeyRegistration", "frmUsersInformation"}, shown.Select(Function(f) f.Name).ToArray())
+        ' None is left for Mono's finalizer, which disposed them laying out their owner's disposed fonts.
+        Assert.True(shown.All(Function(f) f.IsDisposed))
     End Sub
 
     <Fact>
