@@ -214,9 +214,8 @@ Public Class AccessControl
 #End Region
 
     ''' <summary>
-    ''' Loads identity and permissions for strUserName. A function with no UserFunctions row keeps
-    ''' whatever value it already held. On the first call that is "View"; on a later call it is the
-    ''' previous user's value, because nothing here resets the permissions.
+    ''' Loads identity and permissions for strUserName. A function with no UserFunctions row is
+    ''' reset to "View" once the user is found, so no value carries over from a previous user.
     ''' </summary>
     Public Shared Sub acUserPrivileges(ByVal strUserName As String)
         Dim strSql As String
@@ -230,12 +229,15 @@ Public Class AccessControl
             acUserId = dtUser.Rows(0).Item("UserId").ToString
             acUserName = dtUser.Rows(0).Item("UserName").ToString
             acDislayName = dtUser.Rows(0).Item("DisplayName").ToString
+            acDNew = "View" : acMCust = "View" : acMCont = "View" : acMProjs = "View" : acMMods = "View" : acMProgs = "View"
+            acMPrios = "View" : acMSevs = "View" : acMReps = "View" : acMDTs = "View" : acMDSs = "View" : acMUsers = "View"
+            acMRoles = "View" : acRDL = "View" : acRDA = "View" : acOPrefs = "View" : acOSPs = "View" : acHR = "View"
 
             ' Rows are ordered by FunctionId and each match overwrites the last. If two rows share
             ' a FunctionName, the one with the higher FunctionId wins.
             strSql = "Select * from UserFunctions where UserName = '" & Replace(strUserName, "'", "''") & "' order by FunctionId"
             dtPrivilege = sConnection.getTable(strSql)
-            ' A Nothing table leaves every permission unchanged.
+            ' A Nothing table leaves every permission at "View".
             If Not dtPrivilege Is Nothing Then
                 For i = 0 To dtPrivilege.Rows.Count - 1
                     ' FunctionName must equal one of these literals. A row that matches none of
