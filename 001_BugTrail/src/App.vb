@@ -357,6 +357,7 @@ Public Class HandleForms
                     p_frmMain.tlbMain.Buttons.Item(9).Enabled = False
                     p_frmMain.tlbMain.Buttons.Item(10).Enabled = False
                     If Not p_frmAdminOptions Is Nothing Then
+                        p_frmAdminOptions.Dispose()
                         p_frmAdminOptions = Nothing
                     End If
                     ' A new instance is created on every request. It is shown modally without an

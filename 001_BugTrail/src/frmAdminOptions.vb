@@ -15,6 +15,7 @@ Public Class frmAdminOptions
     Private Sub btnMailOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMailOptions.Click
         p_frmMailOptions = New frmMailOptions
         p_frmMailOptions.ShowDialog(Me)
+        p_frmMailOptions.Dispose()
         p_frmMailOptions = Nothing
     End Sub
 
@@ -27,7 +28,6 @@ Public Class frmAdminOptions
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        p_frmAdminOptions = Nothing
         Me.Close()
     End Sub
 
