@@ -14,11 +14,12 @@ Public Class DefectLog
     ''' <remarks></remarks>
     Public Overloads Shared Function clearImages() As Boolean
         If dtImage Is Nothing Then
-            ' Nothing converts to False, and the Else branch has no Return, so this function
-            ' always returns False.
+            ' Nothing converts to False, so this function returns False when there is no image
+            ' table.
             Return Nothing
         Else
             dtImage.Clear()
+            Return True
         End If
     End Function
 
@@ -45,8 +46,8 @@ Public Class DefectLog
             ' image becomes current for moveImage, deleteImage and updateImage.
             p_l_dtr_Images.Item(0) = getImageId()
             p_l_dtr_Images.Item(1) = p_l_dtr_Images.Item(0).ToString.Trim & ".jpg"
-            ' to hold sql server reserved characters in remarks 
-            p_l_dtr_Images.Item(2) = ImageRemarks.Replace("'", "''")
+            ' remarks are stored as given; saving passes them as parameters
+            p_l_dtr_Images.Item(2) = ImageRemarks
 
             dtImage.Rows.Add(p_l_dtr_Images)
 
@@ -91,8 +92,8 @@ Public Class DefectLog
             ' Edit the Values which needs to be updated
             p_l_dtr_Image.BeginEdit()
             p_l_dtr_Image.Item(1) = p_l_dtr_Image.Item(0).ToString.Trim & ".jpg"
-            ' to hold sql server reserved characters in remarks 
-            p_l_dtr_Image.Item(2) = ImageRemarks.Replace("'", "''")
+            ' remarks are stored as given; saving passes them as parameters
+            p_l_dtr_Image.Item(2) = ImageRemarks
             p_l_dtr_Image.EndEdit()
 
             Using fs As New FileStream(ImagePath & cImageId.ToString.Trim & ".jpg", FileMode.Create)
@@ -237,8 +238,8 @@ Public Class DefectLog
     Public Overloads Shared Sub deleteImage(ByVal path As String)
         Dim strPath As String
         Try
-            ' If dtImage is Nothing, the exception is swallowed. The file is deleted before the
-            ' row, and cImageId still names the removed id afterwards.
+            ' If dtImage is Nothing, or the file cannot be deleted, the error is shown. The file is
+            ' deleted before the row, and cImageId still names the removed id afterwards.
             If dtImage.Rows.Count > 0 Then
                 For intCnt As Integer = 0 To dtImage.Rows.Count - 1
                     If dtImage.Rows(intCnt).Item(0).ToString = cImageId.ToString Then
@@ -252,7 +253,7 @@ Public Class DefectLog
             ' Counts every call, whether or not a row was removed.
             cImageDelId += 1
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, p_Message)
         End Try
     End Sub
 
@@ -266,8 +267,8 @@ Public Class DefectLog
     ''' <remarks></remarks>
     <CLSCompliant(False)> _
     Public Overloads Shared Function updateImage(ByVal path As String, ByVal remarks As String, ByVal b As ImageAnnotation.oImageAnnotate) As Integer
-        ' When the id matches, remarks are always written, and they are stored as given, without
-        ' the quote doubling done in AddImage. Returns the image id once the annotated image is
+        ' When the id matches, remarks are always written, and they are stored as given, as in
+        ' AddImage. Returns the image id once the annotated image is
         ' saved over its file. Otherwise returns 0, including when b is Nothing. Errors are
         ' swallowed.
         Dim flg As Integer = 0
@@ -863,6 +864,7 @@ Public Class DefectLog
                 If saveImagesDb(defID, prjName, "N"c, objCn, trans) Then
                     saveSysInformation(defID, trans, objCn)
                     trans.Commit()
+                    deleteNewDefectTemp()
                     Return True
                 Else
                     trans.Rollback()
@@ -1059,15 +1061,6 @@ Public Class DefectLog
                     End If
                     sqlCmd = Nothing
                 Next
-                If type = "N"c Then
-                    Try
-                        ' After a new defect's images are stored, its temporary folder is removed.
-                        ' If the folder cannot be deleted, its files are killed instead.
-                        Directory.Delete(Application.StartupPath & "\Temp\(New Defect)\", True)
-                    Catch
-                        Kill(Application.StartupPath & "\Temp\(New Defect)\*.*")
-                    End Try
-                End If
                 Return True
             Else
                 Return True
@@ -1080,7 +1073,24 @@ Public Class DefectLog
     End Function
 
     ''' <summary>
-    ''' Type "N" reads from Temp\(New Defect)\ and deletes the file after reading it. Other types
+    ''' After a new defect's images are committed, its temporary folder is removed. If the folder
+    ''' cannot be deleted, its files are killed instead.
+    ''' </summary>
+    Private Shared Sub deleteNewDefectTemp()
+        If dtImage Is Nothing OrElse dtImage.Rows.Count = 0 Then Return
+        Try
+            Directory.Delete(Application.StartupPath & "\Temp\(New Defect)\", True)
+        Catch
+            Try
+                Kill(Application.StartupPath & "\Temp\(New Defect)\*.*")
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, p_Message)
+            End Try
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Type "N" reads from Temp\(New Defect)\. Other types
     ''' read from &lt;startup&gt;\&lt;project&gt;\&lt;defectId&gt;\. imgPath is a file name within
     ''' that folder.
     ''' </summary>
@@ -1094,9 +1104,6 @@ Public Class DefectLog
         Dim arrImage(CInt(objFileStream.Length) - 1) As Byte
         objFileStream.Read(arrImage, 0, CInt(objFileStream.Length))
         objFileStream.Close()
-        If type = "N"c Then
-            System.IO.File.Delete(Application.StartupPath & "\Temp\(New Defect)\" & imgPath)
-        End If
         Return arrImage
     End Function
 
@@ -1171,7 +1178,7 @@ Public Class DefectLog
             Dim sqlCmd As New SqlDataAdapter("select * from tblDefectLog where ReportedDt='" & dtRD.Date.ToString & "'", sConnection.getCnString)
             sqlCmd.Fill(dsDefectLog, "tblDefectLog")
         Else
-            Dim sqlCmd As New SQLiteDataAdapter("select * from tblDefectLog where ReportedDt='" & dtRD.Date.ToString & "'", sConnection.getCnString)
+            Dim sqlCmd As New SQLiteDataAdapter("select * from tblDefectLog where ReportedDt='" & dtRD.Date.ToString("yyyy-MM-dd") & "'", sConnection.getCnString)
             sqlCmd.Fill(dsDefectLog, "tblDefectLog")
         End If
 
@@ -1202,13 +1209,16 @@ Public Class DefectLog
             End If
             If dtImage.Rows.Count > 0 Then
                 ' The image data is written to disk so the file names in dtImage resolve under
-                ' <startup>\<project>\<defectId>\. Any error is swallowed and False is returned.
+                ' <startup>\<project>\<defectId>\. Any error is shown, the image table is cleared
+                ' and False is returned.
                 saveImagesToFile(defectId, project)
                 Return True
             Else
                 Return False
             End If
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, p_Message)
+            If Not dtImage Is Nothing Then dtImage.Clear()
         End Try
         Return False
     End Function
@@ -1418,8 +1428,8 @@ Public Class DefectLog
         ' createFileList first, then insertImgFileList for each image, then closeFileList. Each
         ' call opens the file for append.
         Dim sw As New System.IO.StreamWriter(filePath, True)
-        sw.WriteLine("<xml xmlns:o=urn:schemas-microsoft-com:office:office>")
-        sw.WriteLine("<o:MainFile HRef=../myDoc.htm/>")
+        sw.WriteLine("<xml xmlns:o=""urn:schemas-microsoft-com:office:office"">")
+        sw.WriteLine("<o:MainFile HRef=""../myDoc.htm""/>")
         sw.Close()
     End Sub
 
@@ -1430,14 +1440,14 @@ Public Class DefectLog
             createFileList(filePath)
         End If
         Dim sw As New System.IO.StreamWriter(filePath, True)
-        sw.WriteLine("<o:File HRef=" & imgPath & "/>")
+        sw.WriteLine("<o:File HRef=""" & imgPath & """/>")
         sw.Close()
     End Sub
 
     Public Shared Sub closeFileList(ByVal filePath As String)
         Dim sw As New System.IO.StreamWriter(filePath, True)
         ' The list ends with an entry for itself, just before the closing tag.
-        sw.WriteLine("<o:File HRef=filelist.xml/>")
+        sw.WriteLine("<o:File HRef=""filelist.xml""/>")
         sw.WriteLine("</xml>")
         sw.Close()
     End Sub
