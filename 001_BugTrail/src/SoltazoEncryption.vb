@@ -13,7 +13,7 @@ Public Class SoltazoEncryption
         objTripleDes = New TripleDESCryptoServiceProvider
         objTripleDes.Key = keyHash
         objTripleDes.Mode = CipherMode.ECB
-        Dim buffer As Byte() = Encoding.ASCII.GetBytes(originalPassword)
+        Dim buffer As Byte() = Encoding.UTF8.GetBytes(originalPassword)
         strEncrypted = Convert.ToBase64String(objTripleDes.CreateEncryptor().TransformFinalBlock(buffer, 0, buffer.Length))
         objTripleDes = Nothing
         Return strEncrypted
@@ -30,7 +30,7 @@ Public Class SoltazoEncryption
             objTripleDes.Key = keyHash
             objTripleDes.Mode = CipherMode.ECB
             buffer = Convert.FromBase64String(encryptedString)
-            strDecrypted = Encoding.ASCII.GetString(objTripleDes.CreateDecryptor().TransformFinalBlock(buffer, 0, buffer.Length))
+            strDecrypted = Encoding.UTF8.GetString(objTripleDes.CreateDecryptor().TransformFinalBlock(buffer, 0, buffer.Length))
             objTripleDes = Nothing
         Catch ex As CryptographicException
         End Try
