@@ -12,7 +12,9 @@ Public Class SystemInformation
         Dim objProp As PropertyData
         Dim strValue, strName As String
 
-        For Each objMgmt In objSearcher.Get()
+        Using objSearcher
+        Using colResults As ManagementObjectCollection = objSearcher.Get()
+        For Each objMgmt In colResults
             If Not objMgmt Is Nothing AndAlso objMgmt.Properties.Count > 0 Then
                 colProps = objMgmt.Properties
                 For Each objProp In colProps
@@ -36,7 +38,10 @@ Public Class SystemInformation
                 Next
                 strInfo &= "<br>"
             End If
+            If Not objMgmt Is Nothing Then objMgmt.Dispose()
         Next
+        End Using
+        End Using
         Return strInfo
     End Function
 

@@ -34,18 +34,35 @@ Namespace System.Management
         Inherits List(Of PropertyData)
     End Class
 
+    ' Nothing here holds a handle, so Dispose has nothing to release.
     Public Class ManagementObject
+        Implements IDisposable
         Public ReadOnly Property Properties() As New PropertyDataCollection
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    Public Class ManagementObjectCollection
+        Inherits List(Of ManagementObject)
+        Implements IDisposable
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public Class ManagementObjectSearcher
+        Implements IDisposable
         Private ReadOnly _query As SelectQuery
 
         Public Sub New(ByVal query As SelectQuery)
             _query = query
         End Sub
 
-        Public Function [Get]() As List(Of ManagementObject)
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
+        Public Function [Get]() As ManagementObjectCollection
             Dim obj As New ManagementObject
             Dim props As PropertyDataCollection = obj.Properties
             Select Case _query.ClassName
@@ -61,7 +78,7 @@ Namespace System.Management
                     props.Add(New PropertyData("UserName", Environment.UserName, CimType.String))
                     props.Add(New PropertyData("TotalPhysicalMemory", ReadMemTotal(), CimType.UInt64))
             End Select
-            Dim result As New List(Of ManagementObject)
+            Dim result As New ManagementObjectCollection
             If props.Count > 0 Then result.Add(obj)
             Return result
         End Function
