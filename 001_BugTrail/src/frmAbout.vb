@@ -33,7 +33,7 @@ Public Class frmAbout
         Try
             ' A missing key or value throws here. The empty Catch swallows it and the labels
             ' keep their designer text.
-            Dim objKeyInfo As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\DORLEFEN\Bug Trail Desktop")
+            Using objKeyInfo As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\DORLEFEN\Bug Trail Desktop")
             Dim cdKey, finalKey As String
             finalKey = Nothing
             If Not objKeyInfo.GetValue("License").ToString.Trim() = "" Then
@@ -54,6 +54,7 @@ Public Class frmAbout
             If Not objKeyInfo.GetValue("Version").ToString.Trim() = "" Then
                 lblVersion.Text = "Version " & objKeyInfo.GetValue("Version").ToString.Trim()
             End If
+            End Using
         Catch
         End Try
         Application.DoEvents()
