@@ -109,16 +109,6 @@ Partial Public Class frmContacts
             Return bHasErr
         End If
 
-        If Convert.ToBoolean(txtPhoneno.Text.IndexOf("'", 0) = -1) = False Then
-            txtPhoneno.Text = txtPhoneno.Text.Replace("'", "''")
-        End If
-        If Convert.ToBoolean(txtEmail.Text.IndexOf("'", 0) = -1) = False Then
-            txtEmail.Text = txtEmail.Text.Replace("'", "''")
-        End If
-        If Convert.ToBoolean(txtRemarks.Text.IndexOf("'", 0) = -1) = False Then
-            txtRemarks.Text = txtRemarks.Text.Replace("'", "''")
-        End If
-
         Return bHasErr
 
     End Function
@@ -230,8 +220,8 @@ Partial Public Class frmContacts
                 End If
             End If
             sSql = "update tblcontacts set Contact='" & txtContact.Text.Trim & "',Phone='" & _
-               txtPhoneno.Text.Trim & "',Email='" & txtEmail.Text.Trim & _
-               "',Remarks='" & txtRemarks.Text.Trim & "',MyStatus='N' where ContactId=" & contactId.ToString & ""
+               txtPhoneno.Text.Trim.Replace("'", "''") & "',Email='" & txtEmail.Text.Trim.Replace("'", "''") & _
+               "',Remarks='" & txtRemarks.Text.Trim.Replace("'", "''") & "',MyStatus='N' where ContactId=" & contactId.ToString & ""
             If excuteCommand(sSql, myConn) Then
                 MessageBox.Show("Contact saved", p_Message)
                 LogThisTransaction("Contact Master", "Updated contact " & txtContact.Text.Trim)
@@ -251,17 +241,18 @@ Partial Public Class frmContacts
             If getContactId(txtContact.Text) = 0 Then
                 contactId = getNewContactId()
                 sSql = "insert into tblcontacts(ContactId,Contact,Phone,Email,Remarks,MyStatus) " & _
-                 "values('" & contactId.ToString & "','" & txtContact.Text.Trim & "','" & txtPhoneno.Text.Trim & "','" & txtEmail.Text.Trim & "','" & _
-                 txtRemarks.Text.Trim & "','N')"
-                excuteCommand(sSql, myConn)
+                 "values('" & contactId.ToString & "','" & txtContact.Text.Trim & "','" & txtPhoneno.Text.Trim.Replace("'", "''") & "','" & txtEmail.Text.Trim.Replace("'", "''") & "','" & _
+                 txtRemarks.Text.Trim.Replace("'", "''") & "','N')"
+                If excuteCommand(sSql, myConn) Then
 
-                MessageBox.Show("New contact saved", p_Message)
-                LogThisTransaction("Contact Master", "Added new contact " & txtContact.Text.Trim)
-                getContacts()
+                    MessageBox.Show("New contact saved", p_Message)
+                    LogThisTransaction("Contact Master", "Added new contact " & txtContact.Text.Trim)
+                    getContacts()
 
-                DefectLog.getContacts(True)
-                getContact()
-                cboContact.Focus()
+                    DefectLog.getContacts(True)
+                    getContact()
+                    cboContact.Focus()
+                End If
             Else
                 MessageBox.Show("A contact with this name already exists", p_Message)
                 txtContact.Focus()
@@ -299,7 +290,7 @@ Partial Public Class frmContacts
             MessageBox.Show("Contact deleted successfully", p_Message)
             LogThisTransaction("Contact Master", "Deleted contact " & txtContact.Text.Trim)
         Catch
-            daContact.Rollback()
+            If daContact IsNot Nothing Then daContact.Rollback()
             MessageBox.Show("Contact could not be deleted this time", p_Message)
         End Try
 
