@@ -190,7 +190,7 @@ Partial Class frmDefectStatus
         '
         'DStatusHelp
         '
-        Me.DStatusHelp.HelpNamespace = "F:\Bug_Trail_Working_Folder\DefectReporter\bin\BugTrail.chm"
+        Me.DStatusHelp.HelpNamespace = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "BugTrail.chm")
         '
         'frmDefectStatus
         '
