@@ -47,6 +47,7 @@ Public Class frmDefectStatus
         ' Always shown as a new modal dialog; afterwards the selected status is reloaded because
         ' its position may have changed.
         If BTMainModule.p_frmEditStatusOrder Is Nothing = False Then
+            BTMainModule.p_frmEditStatusOrder.Dispose()
             BTMainModule.p_frmEditStatusOrder = Nothing
         End If
         BTMainModule.p_frmEditStatusOrder = New frmEditStatusOrder
@@ -77,9 +78,9 @@ Public Class frmDefectStatus
             ' first in the combo.
             mDR(0) = "0"
             mDR(1) = "(New Type)"
+            dtblDStatus.Rows.Add(mDR)
+            dtblDStatus.DefaultView.Sort = "DStatusId"
         End If
-        dtblDStatus.Rows.Add(mDR)
-        dtblDStatus.DefaultView.Sort = "DStatusId"
 
         ' Items can only be cleared once DataSource is detached.
         If Not cmbDStatus.DataSource Is Nothing Then
@@ -202,12 +203,12 @@ Public Class frmDefectStatus
             If Not bResult Then
                 MessageBox.Show("Could not update the status type", BTMainModule.p_Message)
             Else
+                ' Defects hold the status name, not its id, so they are renamed too and take the
+                ' status's archive flag.
+                strSQL = "Update tblDefectLog Set DStatus = '" & txtNewValue.Text.Trim().Replace("'", "''") & "', ArchievalStat = '" & cArchive & "' Where DStatus = '" & cmbDStatus.Text.Trim().Replace("'", "''") & "'"
+                sConnection.excuteCommand(strSQL)
                 MessageBox.Show("Updated the status type successfully", BTMainModule.p_Message)
             End If
-            ' Defects hold the status name, not its id, so they are renamed too and take the
-            ' status's archive flag.
-            strSQL = "Update tblDefectLog Set DStatus = '" & txtNewValue.Text.Trim().Replace("'", "''") & "', ArchievalStat = '" & cArchive & "' Where DStatus = '" & cmbDStatus.Text.Trim().Replace("'", "''") & "'"
-            bResult = sConnection.excuteCommand(strSQL)
         End If
         ' Reloading returns the combo to "(New Type)".
         GetDStatus()

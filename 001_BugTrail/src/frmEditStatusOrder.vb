@@ -124,7 +124,6 @@ Public Class frmEditStatusOrder
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        BTMainModule.p_frmEditStatusOrder = Nothing
         Me.Close()
     End Sub
 
