@@ -216,6 +216,9 @@ Partial Public Class frmMain
     Private Sub mnuLogout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         'Set all Form Objects to Nothing before logging out the app    
+        For Each child As Form In Me.MdiChildren
+            child.Close()
+        Next
         p_frmAbout = Nothing
         ' Clearing these references means the next openForm call for each screen works with a new
         ' instance.
