@@ -229,7 +229,7 @@ Public Class frmModule
 
     ''' <summary>
     ''' Returns True when a check fails, and the caller then stops. A quote in the module name is
-    ''' refused. Quotes in the remarks are doubled instead, and getModule turns them back into
+    ''' refused. Quotes in the remarks are doubled when Save builds its SQL, and getModule turns them back into
     ''' single quotes on load.
     ''' </summary>
     Private Function CheckFields() As Boolean
@@ -249,9 +249,6 @@ Public Class frmModule
             Return blnChecked
         End If
 
-        If Not CBool(txtRemarks.Text.IndexOf("'", 0) = -1) Then
-            txtRemarks.Text = txtRemarks.Text.Replace("'", "''")
-        End If
         Return blnChecked
 
     End Function
@@ -289,10 +286,10 @@ Public Class frmModule
             Return
         End If
 
+        Dim oConn As IDbConnection = Nothing
         Try
             Dim strSql As String
             Dim intProjectId As String = DefectLog.getProjectId(cmbProject.Text.Trim)
-            Dim oConn As IDbConnection
             ' The id is read again from the combo text instead of using the cached field. In the
             ' edit branch, 0 means that name no longer matches a stored module.
             ModuleId = Decimal.Parse(Convert.ToString(getSelModuleId()))
@@ -303,8 +300,18 @@ Public Class frmModule
                     cmbModule.Focus()
                     Exit Sub
                 End If
+                If Not (cmbModule.FindStringExact(txtModule.Text.Trim, -1) = -1 OrElse cmbModule.FindStringExact(txtModule.Text.Trim, -1) = cmbModule.SelectedIndex) Then
+                    MessageBox.Show("This module already exist", p_Message)
+                    txtModule.Focus()
+                    Exit Sub
+                End If
+                If Not (DefectLog.getModuleId(txtModule.Text.Trim) = "0" OrElse DefectLog.getModuleId(txtModule.Text.Trim) = ModuleId.ToString) Then
+                    MessageBox.Show("This module already exist", p_Message)
+                    txtModule.Focus()
+                    Exit Sub
+                End If
                 strSql = "update tblModule set [Module]='" & txtModule.Text.Trim() & "',ProjectId='" & intProjectId.ToString & _
-                    "',Remarks='" & txtRemarks.Text.Trim() & _
+                    "',Remarks='" & txtRemarks.Text.Trim().Replace("'", "''") & _
                     "',MyStatus='N' where ModuleId=" & ModuleId.ToString
                 If sConnection.excuteCommand(strSql, oConn) Then
                     MessageBox.Show("Module saved", p_Message)
@@ -326,7 +333,7 @@ Public Class frmModule
                 ModuleId = Convert.ToDecimal(getNewModuleId())
                 strSql = "insert into tblModule (ModuleId,[Module],ProjectId,Remarks,MyStatus) values(" & ModuleId.ToString & ",'" & _
                 txtModule.Text.Trim() & "','" & intProjectId.Trim & "','" & _
-                txtRemarks.Text.Trim() & "','N')"
+                txtRemarks.Text.Trim().Replace("'", "''") & "','N')"
                 If sConnection.excuteCommand(strSql, oConn) Then
                     MessageBox.Show("New Module saved", p_Message)
                     BTLog.LogThisTransaction("Module Master", "Created module " & txtModule.Text)
@@ -346,6 +353,10 @@ Public Class frmModule
             DefectLogNew.getModules()
         Catch ex As Exception
             MessageBox.Show(ex.StackTrace.ToString, p_Message)
+        Finally
+            If oConn IsNot Nothing AndAlso oConn.State <> ConnectionState.Closed Then
+                sConnection.close_Connection(oConn)
+            End If
         End Try
         cmbModule.Focus()
 
@@ -408,6 +419,7 @@ Public Class frmModule
 
         Dim oConn As IDbConnection
         Dim oTrans As IDbTransaction = Nothing
+        Dim blnCommitted As Boolean = False
 
         oConn = sConnection.open_Connection
         Try
@@ -445,15 +457,18 @@ Public Class frmModule
             sConnection.excuteCommand(strSql, oConn, oTrans)
 
             oTrans.Commit()
-
-            HandleAttachments.RemoveAllExtras()
+            blnCommitted = True
 
             MessageBox.Show("Module deleted successfully", p_Message)
             BTLog.LogThisTransaction("Module Master", "Module " & cmbModule.Text & " deleted.")
 
+            HandleAttachments.RemoveAllExtras()
+
         Catch ex As Exception
-            oTrans.Rollback()
-            MessageBox.Show("Module could not be deleted this time", p_Message)
+            If Not blnCommitted Then
+                oTrans.Rollback()
+                MessageBox.Show("Module could not be deleted this time", p_Message)
+            End If
 
         End Try
 
