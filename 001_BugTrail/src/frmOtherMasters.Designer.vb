@@ -158,7 +158,7 @@ Partial Class frmOtherMasters
 		'
 		'OtherMastersHelp
 		'
-		Me.OtherMastersHelp.HelpNamespace = "F:\Bug_Trail_Working_Folder\DefectReporter\bin\BugTrail.chm"
+		Me.OtherMastersHelp.HelpNamespace = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "BugTrail.chm")
 		'
 		'frmOtherMasters
 		'
