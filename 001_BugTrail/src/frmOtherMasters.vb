@@ -144,7 +144,7 @@ Public Class frmOtherMasters
 			Dim Result As Boolean = sConnection.excuteCommand(strDelete)
 			If Result = True Then
 				MessageBox.Show("Successfully deleted the selected value", p_Message)
-				BTLog.LogThisTransaction(p_OtherMastersOption & "  Master ", "Deleted " & txtNewValue.Text)
+				BTLog.LogThisTransaction(p_OtherMastersOption & "  Master ", "Deleted " & cmbMasterValues.Text.Trim)
 			Else : MessageBox.Show("Could not delete the value at this time", p_Message)
 			End If
 			GetMasterValues()
