@@ -56,7 +56,7 @@ Partial Public Class frmPreferences
             MessageBox.Show("Your connection is no longer valid" + vbCrLf + "Please contact your system administrator", p_Message)
             Return
         End If
-        If cmbProject.Text.Trim() = "" AndAlso cmbModule.Text.Trim() = "(Select an item from the list)" Then
+        If cmbProject.Text.Trim() = "" OrElse cmbModule.Text.Trim() = "(Select an item from the list)" Then
             MessageBox.Show("Select a project and a module from the respective list", p_Message)
             cmbProject.Focus()
             Return
