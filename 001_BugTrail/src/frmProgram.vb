@@ -234,9 +234,6 @@ Public Class frmProgram
 			CheckFields = True
 			Exit Function
 		End If
-        If Convert.ToBoolean(txtRemarks.Text.IndexOf("'", 0) = -1) = False Then
-            txtRemarks.Text = txtRemarks.Text.Replace("'", "''")
-        End If
 
 
 	End Function
@@ -259,10 +256,10 @@ Public Class frmProgram
         End If
         If CheckFields() Then Exit Sub
 
+        Dim con As System.Data.IDbConnection = Nothing
         Try
             Dim projectID As String = DefectLog.getProjectId(cmbProject.Text.Trim())
             Dim moduleId As Decimal = Decimal.Parse(DefectLog.getModuleId(cmbModule.Text.Trim()))
-            Dim con As System.Data.IDbConnection
             Dim strCommand As String
             con = open_Connection()
 
@@ -275,7 +272,7 @@ Public Class frmProgram
                     Exit Sub
                 Else
 
-                    strCommand = "update tblprogram set Program='" + txtProgram.Text + "',ProjectId='" + SqlString(projectID) + "',ModuleId=" + moduleId.ToString() + ",Remarks='" + txtRemarks.Text + "',MyStatus='N' where ProgramId=" + ProgramId.ToString()
+                    strCommand = "update tblprogram set Program='" + txtProgram.Text + "',ProjectId='" + SqlString(projectID) + "',ModuleId=" + moduleId.ToString() + ",Remarks='" + SqlString(txtRemarks.Text) + "',MyStatus='N' where ProgramId=" + ProgramId.ToString()
                     If excuteCommand(strCommand, con) Then
                         MessageBox.Show("Program saved", p_Message)
                         LogThisTransaction("Program Master", "Updated program " + cmbPrograms.Text + " with id " + ProgramId.ToString)
@@ -294,13 +291,14 @@ Public Class frmProgram
                     Exit Sub
                 End If
                 ProgramId = Convert.ToDecimal(getNewSubProgramId())
-                strCommand = "insert into tblProgram (ProgramId,Program,ProjectId,ModuleId,Remarks,MyStatus) values(" & ProgramId.ToString & ",'" & (txtProgram.Text.Trim) & "','" & SqlString(projectID.Trim) & "'," + moduleId.ToString() + ",'" & (txtRemarks.Text.Trim) & "','N')"
+                strCommand = "insert into tblProgram (ProgramId,Program,ProjectId,ModuleId,Remarks,MyStatus) values(" & ProgramId.ToString & ",'" & (txtProgram.Text.Trim) & "','" & SqlString(projectID.Trim) & "'," + moduleId.ToString() + ",'" & SqlString(txtRemarks.Text.Trim) & "','N')"
                 If excuteCommand(strCommand, con) Then
                     MessageBox.Show("New Program saved", p_Message)
                     LogThisTransaction("Program Master", "Added new program " + (txtProgram.Text))
                 End If
             End If
             close_Connection(con)
+            con = Nothing
             cmbPrograms.Tag = "N"
             fillPrograms()
             cmbPrograms.Tag = "Y"
@@ -314,6 +312,8 @@ Public Class frmProgram
         Catch se As Exception
             MessageBox.Show(se.StackTrace.ToString(), p_Message)
             cmbPrograms.Focus()
+        Finally
+            If Not con Is Nothing Then close_Connection(con)
         End Try
     End Sub
     Public Sub PermanentProgramDelete()
@@ -388,6 +388,7 @@ Public Class frmProgram
                 MessageBox.Show("Program " + strtext + "d successfully", p_Message)
                 LogThisTransaction("Program Master", "Program " + txtProgram.Text + " " + strtext + "d")
             End If
+            close_Connection(con)
             cmbPrograms.Tag = "N"
             fillPrograms()
             cmbPrograms.Tag = "Y"
