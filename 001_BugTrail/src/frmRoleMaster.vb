@@ -65,7 +65,7 @@ Partial Public Class frmRoleMaster
 
     Private Sub cmbRoles_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbRoles.SelectedIndexChanged
         If blnGetRoles Then
-            If cmbRoles.Text.Trim() <> "(New Role)" Then
+            If cmbRoles.Text.Trim() <> "(New Role)" AndAlso cmbRoles.Text.Trim() <> "" Then
                 GetRoleValues(cmbRoles.Text.Trim().ToString)
                 If AccessControl.acMRoles = "Full" Then
                     btnDelete.Enabled = True
@@ -128,7 +128,7 @@ Partial Public Class frmRoleMaster
         Dim trMyTrans As IDbTransaction = cnCon.BeginTransaction()
 
         strItem3 = txtRoleName.Text.Trim() & ""
-        strItem4 = txtRemarks.Text.Trim() & ""
+        strItem4 = txtRemarks.Text.Trim().Replace("'", "''") & ""
 
         intRoleid = GetNewRoleId()
         strQuery = "Insert Into tblRoleMaster(RoleId, RoleName, RoleRemarks, RoleStatus) Values(" & intRoleid & ",'" & strItem3 & "','" & strItem4 & "','N')"
@@ -142,6 +142,9 @@ Partial Public Class frmRoleMaster
             Exit Sub
         End Try
         If dtFunctions Is Nothing Then
+            MessageBox.Show("Could not save the role at this time", p_Message)
+            trMyTrans.Rollback()
+            cnCon.Close()
             cmbRoles.Focus()
             Exit Sub
         End If
@@ -159,6 +162,7 @@ Partial Public Class frmRoleMaster
                         Catch exp As Exception
                             MessageBox.Show("Could not insert the permissions for the role at this time, try again" & vbCrLf & exp.Message, p_Message)
                             trMyTrans.Rollback()
+                            cnCon.Close()
                             cmbRoles.Focus()
                             Exit Sub
                         End Try
@@ -188,7 +192,7 @@ Partial Public Class frmRoleMaster
         Dim trMyTrans As IDbTransaction = cnCon.BeginTransaction()
 
         strItem3 = txtRoleName.Text.Trim() & ""
-        strItem4 = txtRemarks.Text.Trim() & ""
+        strItem4 = txtRemarks.Text.Trim().Replace("'", "''") & ""
         strQuery = "Update tblRoleMaster set RoleName = '" & strItem3 & "', RoleRemarks = '" & strItem4 & "' Where RoleId = " & intRoleId
         Try
             sConnection.excuteCommand(strQuery, cnCon, trMyTrans)
@@ -199,7 +203,13 @@ Partial Public Class frmRoleMaster
             cmbRoles.Focus()
             Exit Sub
         End Try
-        If dtFunctions Is Nothing Then Exit Sub
+        If dtFunctions Is Nothing Then
+            MessageBox.Show("Could not update the role at this time", p_Message)
+            trMyTrans.Rollback()
+            cnCon.Close()
+            cmbRoles.Focus()
+            Exit Sub
+        End If
         For intCount = 0 To dtFunctions.Rows.Count - 1
             For Each ctlContainer In pnlRoleFunctions.Controls
                 Dim ctlChild As Control
@@ -333,7 +343,9 @@ Partial Public Class frmRoleMaster
             cmbRoles.Refresh()
             blnGetRoles = True
         End If
-        cmbRoles.SelectedIndex = 0
+        If cmbRoles.Items.Count > 0 Then
+            cmbRoles.SelectedIndex = 0
+        End If
         dr = Nothing
         dtRoles = Nothing
     End Sub
@@ -418,11 +430,6 @@ Partial Public Class frmRoleMaster
             txtRoleName.Focus()
             blnFlag = True
             Return blnFlag
-        Else
-            If txtRemarks.Text.IndexOf("'", 0) <> -1 Then
-                txtRemarks.Text = txtRemarks.Text.Replace("'", "''")
-
-            End If
         End If
         If txtRoleName.Text.Trim() = "" Then
             MessageBox.Show("Enter a name for the role", p_Message)
