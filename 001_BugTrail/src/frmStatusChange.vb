@@ -164,7 +164,7 @@ Public Class frmStatusChange
                 Exit Sub
             End If
         End If
-        If strLastAssignedTo.Trim <> "" Then
+        If Not String.IsNullOrEmpty(strLastAssignedTo) AndAlso strLastAssignedTo.Trim <> "" Then
             If p_UserName <> strLastAssignedTo Then
                 If MessageBox.Show("The defect is already assigned to " & strLastAssignedTo & ", Do you want to continue?", p_Message, MessageBoxButtons.YesNo) = DialogResult.No Then
                     cmbUsers.Focus()
@@ -220,7 +220,7 @@ Public Class frmStatusChange
         & iDStatus & "," _
         & p_modUserId & ",'" & Date.Now.Date.ToShortDateString.ToString & "'," _
         & iAssignedTo & ",'" _
-        & SqlEscape(strTempUserId.ToString().Trim) & "','" & strRemarks & "')"
+        & SqlEscape(strTempUserId.ToString().Trim) & "','" & SqlEscape(strRemarks) & "')"
 
         resultok = Convert.ToString(sConnection.excuteCommand(strSql))
 
@@ -239,15 +239,19 @@ Public Class frmStatusChange
             strSql = "Update tblDefectLog set dStatus = '" & SqlEscape(cmbDStatus.Text.Trim) & "' Where DefectId = '" & SqlEscape(cmbDefectIds.Text.Trim) & "'"
             Dim bresult As Boolean
             bresult = sConnection.excuteCommand(strSql)
-            sendmail.bt_smtpBugId = cmbDefectIds.Text.Trim
-            sendmail.bt_smtpRaisedBy = p_UserName.ToString
-            If strTempEmailIDs <> "" Then
-                SendMailNow(strTempEmailIDs, strTempCCEmailIDs)
-            ElseIf strTempCCEmailIDs <> "" Then
-                SendMailNow(strTempCCEmailIDs, "")
-            End If
+            If bresult Then
+                sendmail.bt_smtpBugId = cmbDefectIds.Text.Trim
+                sendmail.bt_smtpRaisedBy = p_UserName.ToString
+                If strTempEmailIDs <> "" Then
+                    SendMailNow(strTempEmailIDs, strTempCCEmailIDs)
+                ElseIf strTempCCEmailIDs <> "" Then
+                    SendMailNow(strTempCCEmailIDs, "")
+                End If
 
-            MessageBox.Show("Updated status successfully", p_Message)
+                MessageBox.Show("Updated status successfully", p_Message)
+            Else
+                MessageBox.Show("Could not update the status for the defect", p_Message)
+            End If
             GetDefectHistory()
 
         Else
@@ -285,7 +289,7 @@ Public Class frmStatusChange
 
         strsql = "Select * from tblMailOptions"
         dtMaiLOptions = sConnection.getTable(strsql)
-        If Not dtMaiLOptions Is Nothing Then
+        If Not dtMaiLOptions Is Nothing AndAlso dtMaiLOptions.Rows.Count > 0 Then
             If dtMaiLOptions.Rows(0)("smtpmailset").ToString = "Y" Then
                 If dtMaiLOptions.Rows(0)("mailServer").ToString = "System.DBNull" Then
                     sendmail.ServerName = ""
@@ -497,9 +501,6 @@ Public Class frmStatusChange
 
     Private Function CheckFields() As Boolean
         Dim blncheck As Boolean = False
-        If Convert.ToBoolean(txtRemarks.Text.IndexOf("'", 0) = -1) = False Then
-            txtRemarks.Text = txtRemarks.Text.Replace("'", "''")
-        End If
         If cmbUsers.SelectedIndex = -1 Then
             cmbUsers.SelectedIndex = cmbUsers.FindStringExact("(None)")
             cmbUsers.Focus()
@@ -677,7 +678,7 @@ Public Class frmStatusChange
                     Return ""
                 End If
             Else
-                Return "0"
+                Return ""
             End If
         Else
             Return ""
