@@ -51,7 +51,7 @@ Public Class frmUserActionList
     ''' These flags are set by MouseDown when the press lands outside a data cell (header, row
     ''' header, empty area). The next handler call clears the flag and returns without acting, so a
     ''' double-click or context menu off a cell does nothing. A flag stays set until some handler
-    ''' consumes it, whether that handler is reached by mouse, Enter key or button.
+    ''' consumes it; the Enter keys and the buttons clear it first.
     ''' </summary>
     Dim blnInfoCellOk As Boolean
     Dim blnActionCellOk As Boolean
@@ -92,18 +92,22 @@ Public Class frmUserActionList
     End Sub
 
     Private Sub blnActionSC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles blnActionSC.Click
+        blnActionCellOk = False
         mnIStatusChange_Click(sender, e)
     End Sub
 
     Private Sub btnActionDL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActionDL.Click
+        blnActionCellOk = False
         mnINewDefect_Click(sender, e)
     End Sub
 
     Private Sub btnInfoSC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInfoSC.Click
+        blnInfoCellOk = False
         mnIStatusChangeInfo_Click(sender, e)
     End Sub
 
     Private Sub btnInfoDL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInfoDL.Click
+        blnInfoCellOk = False
         mnINewDefectInfo_Click(sender, e)
     End Sub
 
@@ -442,7 +446,9 @@ Public Class frmUserActionList
                             strTmpSQL = "Select DefectStatus from tblDStatus where DStatusId = " & strTmpSQL
                             objView = sConnection.getView(strTmpSQL)
                             If Not objView Is Nothing Then
-                                objMyRowLocal.Item(intj) = objView.Item(0).Item("DefectStatus").ToString
+                                If objView.Count <> 0 Then
+                                    objMyRowLocal.Item(intj) = objView.Item(0).Item("DefectStatus").ToString
+                                End If
                             End If
                             strTmpSQL = ""
                             objView = Nothing
@@ -688,13 +694,15 @@ Public Class frmUserActionList
     Private Sub dgActionItems_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgActionItems.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter acts on the current row. A pending off-cell flag from the last mouse press
-            ' still swallows this call.
+            ' is cleared first.
+            blnActionCellOk = False
             mnIStatusChange_Click(Me, EventArgs.Empty)
         End If
     End Sub
 
     Private Sub dgInfoItems_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgInfoItems.KeyDown
         If e.KeyCode = Keys.Enter Then
+            blnInfoCellOk = False
             mnIStatusChangeInfo_Click(Me, EventArgs.Empty)
         End If
     End Sub
