@@ -128,7 +128,7 @@ Public Class frmUserMaster
                Else
                    btnDeactivate.Text = "&Activate"
                    btnSave.Enabled = False
-                   BTMainModule.p_frmMain.tlbMain.Buttons(9).Enabled = True
+                   BTMainModule.p_frmMain.tlbMain.Buttons(9).Enabled = False
                End If
            End If
        Else
@@ -208,7 +208,7 @@ Public Class frmUserMaster
            Else
                strSQL = "Select RoleName from tblRoleMaster where RoleId = " & strRoleId
                dvRoles = sConnection.getView(strSQL)
-               If dvRoles IsNot Nothing Then
+               If dvRoles IsNot Nothing AndAlso dvRoles.Count > 0 Then
                    strRoleName = dvRoles(0)("RoleName").ToString()
                End If
            End If
@@ -347,9 +347,11 @@ Public Class frmUserMaster
                cmdUsers.ExecuteNonQuery()
                MessageBox.Show("New User Created successfully." & Chr(13) & Chr(10) & "To assign projects, select the user and click the Projects button", BTMainModule.p_Message)
                DefectLog.getUsers(True)
-               cnUsers.Close()
            Catch
                MessageBox.Show("Could not save the user", BTMainModule.p_Message)
+           Finally
+               cnUsers.Close()
+               cnUsers.Dispose()
            End Try
            cmbAllUsers.Focus()
        Else
@@ -426,11 +428,12 @@ Public Class frmUserMaster
                cmdUsers.ExecuteNonQuery()
                MessageBox.Show("Details Saved" & Chr(13) & Chr(10) & "To assign projects, select the user and click the Projects button", BTMainModule.p_Message)
                DefectLog.getUsers(True)
-               cnUsers.Close()
-               cnUsers.Dispose()
                cmdUsers = Nothing
            Catch
                MessageBox.Show("Could not update the details", BTMainModule.p_Message)
+           Finally
+               cnUsers.Close()
+               cnUsers.Dispose()
            End Try
            cmbAllUsers.Focus()
        End If
