@@ -73,7 +73,10 @@ Public Class frmUserProjects
                     Exit Sub
                 End If
             End If
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message & vbCrLf & ex.Source, p_Message)
+            btnSave.Focus()
+            Exit Sub
         End Try
 		' "A" grants every project and writes no rows to tblUserProjects.
 		If chkAllProjects.Checked Then
@@ -85,6 +88,11 @@ Public Class frmUserProjects
 			Exit Sub
 		End If
 		ret = UpdateUser("S")
+		If Not ret Then
+			MessageBox.Show("Could not update the user at this time", p_Message)
+			btnSave.Focus()
+			Exit Sub
+		End If
 		p_frmUserMaster.ProjectStatus = "S"
 		' With status "S" and nothing checked, the user ends with no project rows.
 		If lstProjects.CheckedItems.Count = 0 Then
