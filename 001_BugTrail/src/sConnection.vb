@@ -62,10 +62,13 @@ Public Class sConnection
                 Dim conn As New SQLiteConnection(BT_ConnectionString)
                 ' A new connection always starts closed, so this branch always runs.
                 If (conn.State <> ConnectionState.Open) Then
-                    conn.Open()
-                    conn.Vacuum()
-                    conn.Close()
-                    conn.Dispose()
+                    Try
+                        conn.Open()
+                        conn.Vacuum()
+                    Finally
+                        conn.Close()
+                        conn.Dispose()
+                    End Try
                 End If
             End If
         Catch ex As Exception
@@ -111,9 +114,9 @@ Public Class sConnection
     Public Shared Function get_Parameter(ByVal sqlString As String, ByVal sqldbtype As Integer) As IDbDataParameter
         Try
             If BTMainModule.dbType = BTMainModule.db.msSql Then
-                MyParam = New SqlParameter(sqlString, sqldbtype)
+                MyParam = New SqlParameter(sqlString, CType(sqldbtype, SqlDbType))
             Else
-                MyParam = New SQLiteParameter(sqlString, sqldbtype)
+                MyParam = New SQLiteParameter(sqlString, CType(sqldbtype, DbType))
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -149,8 +152,9 @@ Public Class sConnection
     ''' </summary>
     Public Shared Function excuteCommand(ByVal sqlString As String) As Boolean
         Dim nRec As Integer
+        Dim cn As IDbConnection = Nothing
         Try
-            Dim cn As IDbConnection = open_Connection()
+            cn = open_Connection()
             If BTMainModule.dbType = BTMainModule.db.sqlLite Then
                 Dim mycmd As SQLiteCommand = New SQLiteCommand(sqlString, CType(cn, SQLiteConnection))
                 nRec = mycmd.ExecuteNonQuery()
@@ -165,6 +169,7 @@ Public Class sConnection
                 Return False
             End If
         Catch
+            If cn IsNot Nothing Then close_Connection(cn)
             Return False
         End Try
     End Function
@@ -216,8 +221,9 @@ Public Class sConnection
     Public Shared Function getScalar(ByVal sqlString As String) As Integer
 
         Dim nRec As Integer = 0
+        Dim CN As IDbConnection = Nothing
         Try
-            Dim CN As IDbConnection = open_Connection()
+            CN = open_Connection()
             Dim MyValue As Object
             If BTMainModule.dbType = BTMainModule.db.sqlLite Then
                 Dim myCmd As SQLiteCommand = New SQLiteCommand(sqlString, CType(CN, SQLiteConnection))
@@ -236,6 +242,7 @@ Public Class sConnection
             End If
             Return nRec
         Catch ex As Exception
+            If CN IsNot Nothing Then close_Connection(CN)
             MessageBox.Show(ex.Message.ToString, BTMainModule.p_Message)
             Return 0
         End Try
