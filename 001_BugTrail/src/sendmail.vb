@@ -514,10 +514,10 @@ Public Class sendmail
     ''' shows the box and returns False.
     ''' </summary>
     Public Shared Function SendEmail() As Boolean
-        Dim objMessage As MailMessage
+        Dim objMessage As MailMessage = Nothing
         Dim strFromUser, strToUser, strPassword As String
         Dim strServer As String
-        Dim objClient As SmtpClient
+        Dim objClient As SmtpClient = Nothing
         Try
 
             strFromUser = bt_smtpsendfrom
@@ -586,6 +586,9 @@ Public Class sendmail
                             "1. The Mail server is too busy to process the request." & vbCrLf & _
                             "2. The mail settings provided are incorrect", p_Message)
             Return False
+        Finally
+            If objClient IsNot Nothing Then objClient.Dispose()
+            If objMessage IsNot Nothing Then objMessage.Dispose()
         End Try
     End Function
 
@@ -594,10 +597,10 @@ Public Class sendmail
     ''' per-defect field is read or reset.
     ''' </summary>
     Public Shared Function SendTestEmail() As Boolean
-        Dim objMessage As MailMessage
+        Dim objMessage As MailMessage = Nothing
         Dim strFromUser, strToUser, strPassword As String
         Dim strServer As String
-        Dim objClient As SmtpClient
+        Dim objClient As SmtpClient = Nothing
         Try
             strFromUser = bt_smtpsendfrom
             strToUser = bt_smtpuserto
@@ -633,6 +636,9 @@ Public Class sendmail
                             "1. The Mail server is too busy to process the request." & vbCrLf & _
                             "2. The mail settings provided are incorrect", p_Message)
             Return False
+        Finally
+            If objClient IsNot Nothing Then objClient.Dispose()
+            If objMessage IsNot Nothing Then objMessage.Dispose()
         End Try
     End Function
 
