@@ -59,6 +59,7 @@ Public Class frmUsersInformation
             ' city, state and zip. That makes 14 fields joined by ";;;".
             strRegistration = strRegSplit(0) & ";;;" & Trim(txtName.Text) & ";;;" & Trim(txtCompany.Text) & ";;;" & Trim(txtAddress1.Text) & ";;;" & Trim(txtAddress2.Text) & ";;;" & Trim(txtPhone.Text) & ";;;" & Trim(txtMobile.Text) & ";;;" & Trim(txtEMail.Text) & ";;;" & Trim(strACTCode) & ";;;" & Trim(SystemInformation.ComputerName & ";;;" & Trim(txtLastName.Text) & ";;;" & Trim(txtCity.Text) & ";;;" & Trim(txtState.Text) & ";;;" & Trim(txtZip.Text))
             If rbOffLineRegistration.Checked Then
+                offLineRegistration(strRegistration)
             Else
                 ' "O" means online registration and "A" means activation key. The off-line branch
                 ' leaves strOnlineOrNot unchanged.
@@ -79,26 +80,26 @@ Public Class frmUsersInformation
             strFilePath = activationKeyFilePath & "ReadMails\" & "AttachmailRegistration.txt"
             If System.IO.File.Exists(strFilePath) = True Then
                 System.IO.File.Delete(strFilePath)
-            Else
-                Dim ioFs As System.IO.FileStream
-                ioFs = New System.IO.FileStream(strFilePath, System.IO.FileMode.Create, System.IO.FileAccess.ReadWrite)
-                ioFs.Close()
-                ioFileStream = New System.IO.StreamWriter(strFilePath, True)
-                ioFileStream.Write(strReg)
-                ioFileStream.Close()
-                ioFileStream1 = New System.IO.FileStream(strFilePath, System.IO.FileMode.Open, System.IO.FileAccess.ReadWrite)
-                ReDim readbyte(CInt(ioFileStream1.Length))
-                inCount = ioFileStream1.Read(readbyte, 0, CInt(ioFileStream1.Length))
-                bytContents = System.Convert.ToBase64String(readbyte, 0, readbyte.Length)
-                ioFileStream1.Write(readbyte, 0, readbyte.GetUpperBound(0))
-                ioFileStream1.Close()
-                ioFileStream = New System.IO.StreamWriter(strFilePath, False)
-                ioFileStream.Write(bytContents)
-                ioFileStream.Close()
-                System.Windows.Forms.MessageBox.Show("File located at" & strFilePath & "," & Chr(13) & Chr(10) & " This file mail to obnodor to get the Activation Key.", "Attachmail")
-                System.Windows.Forms.Application.Exit()
             End If
+            Dim ioFs As System.IO.FileStream
+            ioFs = New System.IO.FileStream(strFilePath, System.IO.FileMode.Create, System.IO.FileAccess.ReadWrite)
+            ioFs.Close()
+            ioFileStream = New System.IO.StreamWriter(strFilePath, True)
+            ioFileStream.Write(strReg)
+            ioFileStream.Close()
+            ioFileStream1 = New System.IO.FileStream(strFilePath, System.IO.FileMode.Open, System.IO.FileAccess.ReadWrite)
+            ReDim readbyte(CInt(ioFileStream1.Length) - 1)
+            inCount = ioFileStream1.Read(readbyte, 0, CInt(ioFileStream1.Length))
+            bytContents = System.Convert.ToBase64String(readbyte, 0, readbyte.Length)
+            ioFileStream1.Write(readbyte, 0, readbyte.GetUpperBound(0))
+            ioFileStream1.Close()
+            ioFileStream = New System.IO.StreamWriter(strFilePath, False)
+            ioFileStream.Write(bytContents)
+            ioFileStream.Close()
+            System.Windows.Forms.MessageBox.Show("File located at" & strFilePath & "," & Chr(13) & Chr(10) & " This file mail to obnodor to get the Activation Key.", "Attachmail")
+            System.Windows.Forms.Application.Exit()
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Attachmail")
         End Try
     End Sub
 
@@ -134,6 +135,7 @@ Public Class frmUsersInformation
         ' A record with three to fourteen parts already carries user fields. They are overwritten
         ' in the same positions that Next uses.
         If strRegSplit.GetUpperBound(0) > 1 And strRegSplit.GetUpperBound(0) <= 13 Then
+            ReDim Preserve strRegSplit(13)
             strRegSplit(1) = txtName.Text
             strRegSplit(2) = txtCompany.Text
             strRegSplit(3) = txtAddress1.Text
