@@ -331,6 +331,7 @@ Public Class frmProgram
         If oResult = DialogResult.Cancel Then Exit Sub
         Dim strCommand As String
         Dim oTrans As IDbTransaction = Nothing
+        Dim blnCommitted As Boolean = False
         Dim con As System.Data.IDbConnection
         con = open_Connection()
         Try
@@ -351,12 +352,15 @@ Public Class frmProgram
             strCommand = "Update tblDAttachments set sFileStatus = 'Del' where DefectId not in (Select DefectId from tblDefectLog)"
             excuteCommand(strCommand, con, oTrans)
             oTrans.Commit()
-            HandleAttachments.RemoveAllExtras()
+            blnCommitted = True
             MessageBox.Show("Program deleted successfully", p_Message)
             LogThisTransaction("Program Master", "Deleted program " + txtProgram.Text)
+            HandleAttachments.RemoveAllExtras()
         Catch ex As Exception
-            oTrans.Rollback()
-            MessageBox.Show("Program could not be deleted this time", p_Message)
+            If Not blnCommitted Then
+                oTrans.Rollback()
+                MessageBox.Show("Program could not be deleted this time", p_Message)
+            End If
         End Try
 
         con.Close()

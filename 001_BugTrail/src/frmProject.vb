@@ -335,6 +335,7 @@ Public Class frmProject
         Dim sSql As String
         Dim oConnect As IDbConnection
         Dim oTxn As IDbTransaction = Nothing
+        Dim blnCommitted As Boolean = False
         oConnect = sConnection.open_Connection
         Try
             oTxn = oConnect.BeginTransaction()
@@ -371,12 +372,15 @@ Public Class frmProject
             sConnection.excuteCommand(sSql, oConnect, oTxn)
 
             oTxn.Commit()
-            HandleAttachments.RemoveAllExtras()
+            blnCommitted = True
             MessageBox.Show("Project deleted successfully", p_Message)
             LogThisTransaction("Project Master", "Deleted project " & txtProject.Text)
+            HandleAttachments.RemoveAllExtras()
         Catch
-            oTxn.Rollback()
-            MessageBox.Show("Project could not be deleted this time", p_Message)
+            If Not blnCommitted Then
+                oTxn.Rollback()
+                MessageBox.Show("Project could not be deleted this time", p_Message)
+            End If
         End Try
         oConnect.Close()
 

@@ -475,6 +475,7 @@ Public Class frmUserMaster
        Dim strMessage As String
        Dim cnUsers As IDbConnection
        Dim trnUser As IDbTransaction = Nothing
+       Dim blnCommitted As Boolean = False
        If btnDelete.Enabled = False Then
            Exit Sub
        End If
@@ -539,12 +540,15 @@ Public Class frmUserMaster
            sConnection.excuteCommand(strSQL, cnUsers, trnUser)
 
            trnUser.Commit()
+           blnCommitted = True
+           MessageBox.Show("User deleted successfully", BTMainModule.p_Message)
            'Remove all the extras now
            HandleAttachments.RemoveAllExtras()
-           MessageBox.Show("User deleted successfully", BTMainModule.p_Message)
        Catch
-           trnUser.Rollback()
-           MessageBox.Show("User could not be deleted this time", BTMainModule.p_Message)
+           If Not blnCommitted Then
+               trnUser.Rollback()
+               MessageBox.Show("User could not be deleted this time", BTMainModule.p_Message)
+           End If
        End Try
        cnUsers.Close()
        Call DefectLog.getUsers(True)
