@@ -67,8 +67,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Returns an empty string when the user has no row in tblUserMaster. Only the first matching
-    ''' user row and the first role row are read.
+    ''' Returns an empty string when the user has no row in tblUserMaster or their role is not in
+    ''' tblRoleMaster. Only the first matching user row and the first role row are read.
     ''' </summary>
     Private Function getRole() As String
         Dim role As String = String.Empty
@@ -86,7 +86,7 @@ Partial Public Class frmMain
                 Dim roleq As String = "Select RoleName from tblRoleMaster where RoleId = " & roleId
                 Dim dvrole As DataView
                 dvrole = sConnection.getView(roleq)
-                If Not dvrole Is Nothing Then
+                If Not dvrole Is Nothing AndAlso dvrole.Count > 0 Then
                     role = dvrole(0)("RoleName").ToString()
                 End If
             End If
