@@ -183,6 +183,16 @@ Public Class MasterTests
             m.txtRemarks.Text = "basket"
             Press(main.tlbMain, main.Save)
             Assert.Equal("basket", Scalar("select Remarks from tblModule where Module = 'Cart'"))
+            ' A module cannot be renamed to another module's name.
+            Pick(m.cmbModule, "(New Module)")
+            m.txtModule.Text = "Till"
+            m.btnSave.PerformClick()
+            Pick(m.cmbModule, "Till")
+            m.txtModule.Text = "Cart"
+            m.btnSave.PerformClick()
+            Assert.Equal("Cart,Till", Scalar("select group_concat(Module) from tblModule where ModuleId <> 0"))
+            Pick(m.cmbModule, "Till")
+            m.btnDelete.PerformClick()
 
             Press(main.tlbToolBox, main.tlbPrograms)
             Dim p As frmProgram = p_frmProgram
@@ -297,6 +307,7 @@ Public Class MasterTests
             Pick(f.cmbDStatus, "Open")
             f.txtNewValue.Text = "New"
             f.btnSave.PerformClick()
+            Assert.Contains("Updated the status type successfully", dialogs.Texts)
             Assert.Equal("1|New|SS|1|N;2|Closed|SS|2|Y", Scalar("select group_concat(DStatusId || '|' || DefectStatus || '|' || SortType || '|' || PosId || '|' || ArchievalStat, ';') from tblDStatus"))
             Pick(f.cmbDStatus, "New")
             Press(main.tlbMain, main.Delete)

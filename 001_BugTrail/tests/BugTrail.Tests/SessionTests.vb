@@ -81,6 +81,7 @@ Public Class SessionTests
     <Fact>
     Public Sub LogoutThenAnotherUserLogsInWithTheirRights()
         AddUser(3, "bob", 3, "Bob Ray")
+        AddUser(4, "cy", 0, "")
         Dim admin As frmMain = LogIn("Admin", "Change123")
         Assert.True(admin.mnuAdminOptions.Visible)
         LogOut()
@@ -91,6 +92,10 @@ Public Class SessionTests
         Assert.False(main.mnuCustomer.Enabled)
         Assert.True(main.mnuProject.Enabled)
         Assert.False(main.mnuAdminOptions.Visible)
+        ' A user with no role has no rights of their own, and keeps none of bob's.
+        LogOut()
+        LogIn("cy", "pw", p_frmLogin)
+        Assert.Equal("View", AccessControl.acMCust)
     End Sub
 
     <Fact>
