@@ -12,7 +12,7 @@ Public Class frmStatusChange
     Private strSortType As String
     Private blnActionDone As Boolean
     Private blnDeactivated As Boolean
-    Private blnCellOk As Boolean
+    Private blnOffCell As Boolean
     Private strLastAssignedTo As String
 
     '----------------------------------------------
@@ -799,8 +799,8 @@ Public Class frmStatusChange
     End Sub
 
     Private Sub dgBugHistory_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgBugHistory.DoubleClick
-        If blnCellOk = True Then
-            blnCellOk = False
+        If blnOffCell = True Then
+            blnOffCell = False
             Exit Sub
         End If
         If Not (dgBugHistory.CurrentRowIndex < 0) Then
@@ -820,10 +820,10 @@ Public Class frmStatusChange
 
         Dim dgHitTest As DataGrid.HitTestInfo = Me.dgBugHistory.HitTest(e.X, e.Y)
         If dgHitTest.Type <> DataGrid.HitTestType.Cell Then
-            blnCellOk = True
+            blnOffCell = True
             Return
         Else
-            blnCellOk = False
+            blnOffCell = False
         End If
     End Sub
 

@@ -53,8 +53,8 @@ Public Class frmUserActionList
     ''' double-click or context menu off a cell does nothing. A flag stays set until some handler
     ''' consumes it; the Enter keys and the buttons clear it first.
     ''' </summary>
-    Dim blnInfoCellOk As Boolean
-    Dim blnActionCellOk As Boolean
+    Dim blnInfoOffCell As Boolean
+    Dim blnActionOffCell As Boolean
 
     Private Sub frmUserActionList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -92,22 +92,22 @@ Public Class frmUserActionList
     End Sub
 
     Private Sub blnActionSC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles blnActionSC.Click
-        blnActionCellOk = False
+        blnActionOffCell = False
         mnIStatusChange_Click(sender, e)
     End Sub
 
     Private Sub btnActionDL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActionDL.Click
-        blnActionCellOk = False
+        blnActionOffCell = False
         mnINewDefect_Click(sender, e)
     End Sub
 
     Private Sub btnInfoSC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInfoSC.Click
-        blnInfoCellOk = False
+        blnInfoOffCell = False
         mnIStatusChangeInfo_Click(sender, e)
     End Sub
 
     Private Sub btnInfoDL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInfoDL.Click
-        blnInfoCellOk = False
+        blnInfoOffCell = False
         mnINewDefectInfo_Click(sender, e)
     End Sub
 
@@ -201,8 +201,8 @@ Public Class frmUserActionList
 
     Private Sub mnIStatusChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myAPLocal As String
-        If blnActionCellOk = True Then
-            blnActionCellOk = False
+        If blnActionOffCell = True Then
+            blnActionOffCell = False
             Exit Sub
         End If
 
@@ -227,8 +227,8 @@ Public Class frmUserActionList
 
     Private Sub mnINewDefect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myAPLocal As String
-        If blnActionCellOk = True Then
-            blnActionCellOk = False
+        If blnActionOffCell = True Then
+            blnActionOffCell = False
             Exit Sub
         End If
 
@@ -251,8 +251,8 @@ Public Class frmUserActionList
 
 
     Private Sub mnIDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If blnActionCellOk = True Then
-            blnActionCellOk = False
+        If blnActionOffCell = True Then
+            blnActionOffCell = False
             Exit Sub
         End If
 
@@ -270,8 +270,8 @@ Public Class frmUserActionList
 
     Private Sub mnIStatusChangeInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim myAPLocal As String
-        If blnInfoCellOk = True Then
-            blnInfoCellOk = False
+        If blnInfoOffCell = True Then
+            blnInfoOffCell = False
             Exit Sub
         End If
 
@@ -293,8 +293,8 @@ Public Class frmUserActionList
 
     Private Sub mnINewDefectInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myAPLocal As String
-        If blnInfoCellOk = True Then
-            blnInfoCellOk = False
+        If blnInfoOffCell = True Then
+            blnInfoOffCell = False
             Exit Sub
         End If
 
@@ -316,8 +316,8 @@ Public Class frmUserActionList
     End Sub
 
     Private Sub mnIDeleteInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If blnInfoCellOk = True Then
-            blnInfoCellOk = False
+        If blnInfoOffCell = True Then
+            blnInfoOffCell = False
             Exit Sub
         End If
 
@@ -685,9 +685,9 @@ Public Class frmUserActionList
         ' it.
         Dim myhti As DataGrid.HitTestInfo = dgInfoItems.HitTest(e.X, e.Y)
         If myhti.Type <> DataGrid.HitTestType.Cell Then
-            blnInfoCellOk = True
+            blnInfoOffCell = True
         Else
-            blnInfoCellOk = False
+            blnInfoOffCell = False
         End If
     End Sub
 
@@ -695,14 +695,14 @@ Public Class frmUserActionList
         If e.KeyCode = Keys.Enter Then
             ' Enter acts on the current row. A pending off-cell flag from the last mouse press
             ' is cleared first.
-            blnActionCellOk = False
+            blnActionOffCell = False
             mnIStatusChange_Click(Me, EventArgs.Empty)
         End If
     End Sub
 
     Private Sub dgInfoItems_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgInfoItems.KeyDown
         If e.KeyCode = Keys.Enter Then
-            blnInfoCellOk = False
+            blnInfoOffCell = False
             mnIStatusChangeInfo_Click(Me, EventArgs.Empty)
         End If
     End Sub
@@ -710,9 +710,9 @@ Public Class frmUserActionList
     Private Sub dgActionItems_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgActionItems.MouseDown
         Dim myhti As DataGrid.HitTestInfo = dgActionItems.HitTest(e.X, e.Y)
         If myhti.Type <> DataGrid.HitTestType.Cell Then
-            blnActionCellOk = True
+            blnActionOffCell = True
         Else
-            blnActionCellOk = False
+            blnActionOffCell = False
         End If
     End Sub
 
