@@ -300,12 +300,9 @@ Public Class frmModule
                     cmbModule.Focus()
                     Exit Sub
                 End If
-                If Not (cmbModule.FindStringExact(txtModule.Text.Trim, -1) = -1 OrElse cmbModule.FindStringExact(txtModule.Text.Trim, -1) = cmbModule.SelectedIndex) Then
-                    MessageBox.Show("This module already exist", p_Message)
-                    txtModule.Focus()
-                    Exit Sub
-                End If
-                If Not (DefectLog.getModuleId(txtModule.Text.Trim) = "0" OrElse DefectLog.getModuleId(txtModule.Text.Trim) = ModuleId.ToString) Then
+                Dim intListed As Integer = cmbModule.FindStringExact(txtModule.Text.Trim, -1)
+                Dim strStoredId As String = DefectLog.getModuleId(txtModule.Text.Trim)
+                If (intListed <> -1 AndAlso intListed <> cmbModule.SelectedIndex) OrElse (strStoredId <> "0" AndAlso strStoredId <> ModuleId.ToString) Then
                     MessageBox.Show("This module already exist", p_Message)
                     txtModule.Focus()
                     Exit Sub

@@ -96,7 +96,7 @@ Public Class frmUserProjects
 		p_frmUserMaster.ProjectStatus = "S"
 		' With status "S" and nothing checked, the user ends with no project rows.
 		If lstProjects.CheckedItems.Count = 0 Then
-			If ret Then MessageBox.Show("Project access set successfully", p_Message)
+			MessageBox.Show("Project access set successfully", p_Message)
 			btnSave.Focus()
 			Exit Sub
 		End If
