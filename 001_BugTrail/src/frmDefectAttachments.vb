@@ -311,21 +311,28 @@ Public Class frmDefectAttachments
                             'Insert the file to database with status New
                             sSQLcmd = "Insert into tblDAttachments(DefectId, sFileName, sFilePath, sFileStatus) Values('" & Replace(strDefId, "'", "''") & "','" & Replace(sOnlyFile, "'", "''") & "','" & Replace(strTargetDir, "'", "''") & "','New')"
                             'insert the file to the binary table.
+                            blntcmd = False
                             cnTrans = open_Connection()
                             If cnTrans.State = ConnectionState.Open Then
                                 tTrans = cnTrans.BeginTransaction
                                 ' The content is saved on its own connection and transaction.
                                 ' The tblDAttachments insert below runs afterwards through
-                                ' excuteCommand, outside that transaction.
+                                ' excuteCommand, outside that transaction, and only once the
+                                ' content is stored.
                                 blntcmd = saveAttachmentsToDb(strDefId, sOnlyFile, cnTrans, tTrans) 'save to the database
                                 If blntcmd = True Then   'commit the transaction if success.
                                     tTrans.Commit()
                                 Else    'rollback the transaction
-                                    MessageBox.Show("Could not save attachment in database this time, try again later", p_Message)
                                     tTrans.Rollback()
                                 End If
                             End If
                             cnTrans.Close()
+                            If blntcmd = False Then
+                                MessageBox.Show("Could not save attachment in database this time, try again later", p_Message)
+                                lstAttachments.Items.Remove(IO.Path.GetFileName(strTargetFname).ToString)
+                                btnAttach.Focus()
+                                Exit Sub
+                            End If
                             blnCmdResult = excuteCommand(sSQLcmd)
                             ' A failed insert stops the remaining files. Files handled earlier
                             ' in the loop stay attached.

@@ -231,9 +231,9 @@ Public Class frmDefectlog
     Private Sub btnUpdateImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         If picSnapshot.Image Is Nothing Then
-            DefectLog.updateImage(Application.StartupPath & "\" & cmbProject.Text.Trim & "\" & cmbDefectId.Text.Trim & "\", txtImageRemarks.Text, Nothing)
+            DefectLog.updateImage(Application.StartupPath & IIf(cmbDefectId.Text.Trim = "(New Defect)", "\Temp\", "\" & cmbProject.Text.Trim & "\") & cmbDefectId.Text.Trim & "\", txtImageRemarks.Text, Nothing)
         Else
-            DefectLog.updateImage(Application.StartupPath & "\" & cmbProject.Text.Trim & "\" & cmbDefectId.Text.Trim & "\", txtImageRemarks.Text, picSnapshot)
+            DefectLog.updateImage(Application.StartupPath & IIf(cmbDefectId.Text.Trim = "(New Defect)", "\Temp\", "\" & cmbProject.Text.Trim & "\") & cmbDefectId.Text.Trim & "\", txtImageRemarks.Text, picSnapshot)
         End If
     End Sub
 
@@ -562,17 +562,17 @@ Public Class frmDefectlog
             If strUPStatus = "S" Then
                 Dim myUser As Int32 = p_modUserId
                 ' The user id is numeric and joined unquoted. The 'S' queries limit ids to
-                ' projects listed in ProjectNames for this user; the 'A' queries limit them to
-                ' projects with MyStatus 'N'.
+                ' projects listed in ProjectNames for this user; the 'A' queries, also taken for a
+                ' blank status as GetUserProjects does, limit them to projects with MyStatus 'N'.
                 strSQL = "select DefectId from tblDefectLog where status='N' And ProjectId in (select ProjectShortName from ProjectNames where UserId = " & myUser & ")"
-            ElseIf strUPStatus = "A" Then
+            ElseIf strUPStatus = "A" Or strUPStatus = "" Then
                 strSQL = "select DefectId from tblDefectLog where status='N' And ProjectId in (select projectId from tblProjects where MyStatus='N')"
             End If
         Else
             If strUPStatus = "S" Then
                 Dim myUser As Int32 = p_modUserId
                 strSQL = "select DefectId from tblDefectLog where status='N' And ProjectId in (select ProjectShortName from ProjectNames where UserId = " & myUser & ") And DStatus In (Select DefectStatus From tblDStatus Where ArchievalStat = 'N')"
-            ElseIf strUPStatus = "A" Then
+            ElseIf strUPStatus = "A" Or strUPStatus = "" Then
                 strSQL = "select DefectId from tblDefectLog where status='N' And ProjectId in (select projectId from tblProjects where MyStatus='N') And DStatus In (Select DefectStatus From tblDStatus Where ArchievalStat = 'N')"
             End If
         End If

@@ -187,6 +187,39 @@ Public Class DefectLogTests
         End Using
     End Sub
 
+    ' An attachment whose content cannot be stored is neither listed nor recorded.
+    <Fact>
+    Public Sub AttachmentWhoseContentIsNotStoredIsNotAttached()
+        Seed()
+        Dim notes As String = Path.Combine(Folder, "notes.txt")
+        Directory.CreateDirectory(Folder)
+        File.WriteAllText(notes, "log lines")
+        Scalar("create trigger refuse before insert on tblDFiles begin select raise(abort, 'refused'); end")
+        Using dialogs As New Dialogs(DialogResult.OK, Chooser(notes))
+            Dim main As frmMain = Open(dialogs)
+            Dim att As New frmDefectAttachments With {.strDefId = p_frmDefectLog.cmbDefectId.Text}
+            att.Show()
+            att.btnAttach.PerformClick()
+            Assert.Equal("Could not save attachment in database this time, try again later", dialogs.Texts.Last())
+            Assert.Equal(0L, att.lstAttachments.Items.Count + Scalar("select count(*) from tblDAttachments"))
+            att.btnClose.PerformClick()
+            main.Dispose()
+        End Using
+    End Sub
+
+    ' A user whose project status is blank gets every project's defects, as with "A".
+    <Fact>
+    Public Sub BlankProjectStatusListsTheDefectsOfEveryProject()
+        Seed()
+        AddDefect("PRJ.00001", "Open", "steps")
+        Scalar("update tblUserMaster set ProjectStatus = '' where UserName = 'Admin'")
+        Using dialogs As New Dialogs()
+            Dim main As frmMain = Open(dialogs)
+            Assert.Equal({"(New Defect)", "PRJ.00001"}, Ids(p_frmDefectLog))
+            main.Dispose()
+        End Using
+    End Sub
+
     ' Attachments of a new defect that is closed unsaved leave nothing behind, so a later new
     ' defect cannot pick their contents up.
     <Fact>
