@@ -64,8 +64,9 @@ Public Class Exporting
         strImgDirName = strImgDirName + "_files"
         strImgDirPath = Directory.GetParent(fileName).ToString + "\" + strImgDirName
         ' The first row is read here so the page heading can use its project column. The Do loop
-        ' handles that row before it calls Read again.
-        objdr.Read()
+        ' handles that row before it calls Read again. With no rows the report holds its headers
+        ' alone.
+        Dim blnHasRows As Boolean = objdr.Read()
         If Not (objdr Is Nothing) Then
             If Directory.Exists(strImgDirPath) Then
                 Dim strFiles() As String = Directory.GetFiles(strImgDirPath)
@@ -95,8 +96,9 @@ Public Class Exporting
             Dim defRaisedBy As String = ""
             Dim defSystemInfo As String = ""
             'insert project heading....
-            insertOpenHeaders(sw, objdr("project").ToString, strImgDirName)
+            insertOpenHeaders(sw, If(blnHasRows, objdr("project").ToString, ""), strImgDirName)
             Do
+                If Not blnHasRows Then Exit Do
                 ' Rows must arrive grouped by defect id. A defect's closing part (system
                 ' information and reporter) is written only when a different id appears, so an id
                 ' that shows up again later gets a second details table.

@@ -147,6 +147,9 @@ Public Class ReportTests
             Assert.Contains("<b>1. </b>log.txt", html)
             Assert.Contains("src= "".\report_files\4.png""", html)
             Assert.Equal({"1.png", "2.png", "4.png", "image003.gif"}, Directory.GetFiles(Path.Combine(outDir, "report_files")).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n))
+            ' Filters changed to match no defect give a report without defects.
+            f.dtpFromDt.Value = New Date(2030, 1, 1) : f.dtpFromDt.Checked = True
+            Assert.DoesNotContain("Identified By", Export(f, "report.html", dialogs))
             main.Dispose()
         End Using
     End Sub
