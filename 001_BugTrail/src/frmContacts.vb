@@ -283,7 +283,7 @@ Partial Public Class frmContacts
 
             Application.DoEvents()
             sSql = "Delete from tblContacts where ContactId = " & contactId & ""
-            excuteCommand(sSql, myConn, daContact)
+            If Not excuteCommand(sSql, myConn, daContact) Then Throw New DataException(sSql)
 
             daContact.Commit()
 

@@ -23,6 +23,8 @@ Public Class frmCustomer
     Private Sub frmCustomer_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         HandleForms.ActivateButton("Customers")
 
+        ' Coming back from another window keeps the unsaved edits; Load has read the customer.
+        Dim blnBack As Boolean = blnDeactivated
         If blnDeactivated = True Then
             blnDeactivated = False
         End If
@@ -46,7 +48,7 @@ Public Class frmCustomer
             End If
         End If
         p_frmMain.StatusBar1.Panels(0).Text = Me.Text
-        cmbCustomers_SelectedIndexChanged(Me, System.EventArgs.Empty)
+        If Not blnBack Then cmbCustomers_SelectedIndexChanged(Me, System.EventArgs.Empty)
     End Sub
     Private Sub frmCustomer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the display for the Form
@@ -378,6 +380,7 @@ Public Class frmCustomer
                 cmbCustomers.Focus()
             Catch
                 dTran.Rollback()
+                MessageBox.Show("Customer could not be saved this time", p_Message)
             End Try
         Else 'create the new customer 
 
@@ -412,6 +415,7 @@ Public Class frmCustomer
                 cmbCustomers.Focus()
             Catch
                 dTran.Rollback()
+                MessageBox.Show("Customer could not be saved this time", p_Message)
             End Try
 
         End If
@@ -446,7 +450,7 @@ Public Class frmCustomer
             sConnection.excuteCommand(sSql, Obj_Connection, dTrans)
 
             sSql = "Delete from tblCustomer where CustomerId = " & CustomerId.ToString
-            sConnection.excuteCommand(sSql, Obj_Connection, dTrans)
+            If Not sConnection.excuteCommand(sSql, Obj_Connection, dTrans) Then Throw New DataException(sSql)
 
             Application.DoEvents()
             dTrans.Commit()

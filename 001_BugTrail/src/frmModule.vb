@@ -430,7 +430,7 @@ Public Class frmModule
             sConnection.excuteCommand(strSql, oConn, oTrans)
 
             strSql = "Delete from tblModule where ModuleId = " & ModuleId.ToString
-            sConnection.excuteCommand(strSql, oConn, oTrans)
+            If Not sConnection.excuteCommand(strSql, oConn, oTrans) Then Throw New DataException(strSql)
 
             Application.DoEvents()
 

@@ -339,7 +339,7 @@ Public Class frmProgram
             strCommand = "Delete from tblDefectLog where ProgramId = '" & ProgramId.ToString() & "'"
             excuteCommand(strCommand, con, oTrans)
             strCommand = "Delete from tblProgram where ProgramId = " & ProgramId.ToString()
-            excuteCommand(strCommand, con, oTrans)
+            If Not excuteCommand(strCommand, con, oTrans) Then Throw New DataException(strCommand)
             Application.DoEvents()
             strCommand = "Delete from tblDLImageDt where DefectId not in (Select DefectId from tblDefectLog)"
             excuteCommand(strCommand, con, oTrans)

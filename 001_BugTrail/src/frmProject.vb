@@ -352,7 +352,7 @@ Public Class frmProject
             sConnection.excuteCommand(sSql, oConnect, oTxn)
 
             sSql = "Delete from tblProjects where Id = " & projectId.ToString
-            sConnection.excuteCommand(sSql, oConnect, oTxn)
+            If Not sConnection.excuteCommand(sSql, oConnect, oTxn) Then Throw New DataException(sSql)
             Application.DoEvents()
 
             'Delete all extras
@@ -463,6 +463,7 @@ Public Class frmProject
                 End If
             Catch
                 oTxn.Rollback()
+                MessageBox.Show("Project could not be saved this time", p_Message)
                 cmbProject.Focus()
             End Try
         Else 'New project
@@ -514,6 +515,7 @@ Public Class frmProject
                 End If
             Catch
                 If Not oTxn Is Nothing Then oTxn.Rollback()
+                MessageBox.Show("Project could not be saved this time", p_Message)
                 cmbProject.Focus()
             End Try
         End If

@@ -520,7 +520,7 @@ Public Class frmUserMaster
 
            'Delete the user
            strSQL = "Delete from tblUserMaster where UserId = " & intUserid.ToString
-           sConnection.excuteCommand(strSQL, cnUsers, trnUser)
+           If Not sConnection.excuteCommand(strSQL, cnUsers, trnUser) Then Throw New DataException(strSQL)
            System.Windows.Forms.Application.DoEvents()
 
            'Then remove all extras if any.. All defects are deleted so this will remove all extra records from all tables

@@ -62,10 +62,10 @@ Public Class frmUserProjects
 		'First we have to delete all project entries for that user from 
 		'tblUserProjects
         Try
-            ' Existing rows are removed outside the transaction below, and only when at least one
-            ' exists.
+            ' Existing rows are removed here, and only when at least one exists, unless projects are
+            ' checked: then the transaction below removes them.
             Count = getScalar("Select Count(*) from tblUserProjects where userid = " & UserId)
-            If Count > 0 Then
+            If Count > 0 And (chkAllProjects.Checked Or lstProjects.CheckedItems.Count = 0) Then
                 ret = excuteCommand(strUNPRJSql)
                 If Not ret Then
                     MessageBox.Show("Could not update the user at this time", p_Message)
@@ -101,12 +101,15 @@ Public Class frmUserProjects
 			Exit Sub
 		End If
 		conPrjs = sConnection.open_Connection
-		' The inserts share one transaction, and the first failed insert stops the loop and rolls
-		' all of them back. The earlier delete and status update are not part of it, so they stay.
+		' The delete of the old rows and the inserts share one transaction, and the first failure
+		' stops the loop and rolls all of them back. The earlier status update is not part of it,
+		' so it stays.
 		txnPrjs = conPrjs.BeginTransaction
 		ret = False
 		Try
+			ret = (Count = 0) OrElse sConnection.excuteCommand(strUNPRJSql, conPrjs, txnPrjs)
 			For index = 0 To Me.lstProjects.CheckedItems.Count - 1
+				If Not ret Then Exit For
 				Dim drv As DataRowView = CType(lstProjects.CheckedItems(index), DataRowView)
 				' Column 1 is Project, from the Select Id, Project query bound to the list.
 				Dim strTemp As String = drv.Item(1).ToString

@@ -32,6 +32,11 @@ Public Class MasterTests
             Assert.Equal("555", Scalar("select Phone from tblCustomer where Customer = 'Acme'"))
 
             Scalar("insert into tblProjects (Id, ProjectId, Project, CustomerId) values (1, 'WEB', 'Web Shop', 1)")
+            RefuseDeletes("tblCustomer", True)
+            Pick(f.cmbCustomers, "Acme")
+            Press(main.tlbMain, main.Delete)
+            Assert.Equal({"Customer could not be deleted this time", 1L}, {dialogs.Texts.Last(), Scalar("select CustomerId from tblProjects")})
+            RefuseDeletes("tblCustomer", False)
             Pick(f.cmbCustomers, "Acme")
             Press(main.tlbMain, main.Delete)
             Assert.Contains(dialogs.Texts, Function(t) t.StartsWith("Deleting a customer will also delete all the associations"))
@@ -63,6 +68,32 @@ Public Class MasterTests
             f.btnDeletecontact.PerformClick()
             f.btnSave.PerformClick()
             Assert.Equal("Bob", Scalar("select group_concat(Contact) from CustContacts"))
+            main.Dispose()
+        End Using
+    End Sub
+
+    ' Edits survive a visit to Contacts, and a save that then fails (the contact was deleted there) says so.
+    <Fact>
+    Public Sub CustomerEditsSurviveAVisitToContactsAndAFailedSaveIsReported()
+        FreshDatabase()
+        Scalar("insert into tblContacts values (1, 'Bob', '', '', '', 'N')")
+        Using dialogs As New Dialogs()
+            Dim main As frmMain = Login("Admin", "Change123", dialogs)
+            main.mnuCustomer.PerformClick()
+            Dim f As frmCustomer = p_frmCustomer
+            f.txtCustomer.Text = "Acme"
+            Pick(f.cmbContact, "Bob")
+            f.btnAddContact.PerformClick()
+            f.btnContacts.PerformClick()
+            Pick(p_frmContacts.cboContact, "Bob")
+            p_frmContacts.btnDelete.PerformClick()
+            ' Mono raises neither event when a child window goes back and forth, so they are raised here.
+            For Each raise As String In {"OnDeactivate", "OnActivated"}
+                GetType(Form).GetMethod(raise, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+            Next
+            Assert.Equal("Acme", f.txtCustomer.Text)
+            f.btnSave.PerformClick()
+            Assert.Equal("Customer could not be saved this time", dialogs.Texts.Last())
             main.Dispose()
         End Using
     End Sub
@@ -109,6 +140,11 @@ Public Class MasterTests
             Assert.Equal("555-2|bob@acme.com", Scalar("select Phone || '|' || Email from tblContacts where Contact = 'Bob'"))
 
             Scalar("insert into tblCustContacts values (1, 1)")
+            RefuseDeletes("tblContacts", True)
+            Pick(f.cboContact, "Bob")
+            f.btnDelete.PerformClick()
+            Assert.Equal({"Contact could not be deleted this time", 1L}, {dialogs.Texts.Last(), Scalar("select count(*) from tblCustContacts")})
+            RefuseDeletes("tblContacts", False)
             Pick(f.cboContact, "Bob")
             f.btnDelete.PerformClick()
             Assert.Equal(0L, Scalar("select count(*) from tblContacts") + Scalar("select count(*) from tblCustContacts"))
@@ -156,6 +192,11 @@ Public Class MasterTests
             Scalar("insert into tblModule values (1, 'Cart', 1, '', 'N')")
             Scalar("insert into tblProgram values (1, 'Pay', 1, 1, '', 'N')")
             Scalar("insert into tblDefectLog (DefectId, ProjectId, ModuleId) values ('WEB.00001', 'WEB', 1)")
+            RefuseDeletes("tblProjects", True)
+            Pick(f.cmbProject, "Web Shop")
+            f.btnDelete.PerformClick()
+            Assert.Equal({"Project could not be deleted this time", 1L}, {dialogs.Texts.Last(), Scalar("select count(*) from tblDefectLog")})
+            RefuseDeletes("tblProjects", False)
             Pick(f.cmbProject, "Web Shop")
             f.btnDelete.PerformClick()
             Assert.Equal(0L, Scalar("select (select count(*) from tblProjects) + (select count(*) from tblModule where ModuleId <> 0) + (select count(*) from tblProgram where ProgramId <> 0) + (select count(*) from tblDefectLog) + (select count(*) from tblPrjContacts)"))
@@ -224,10 +265,22 @@ Public Class MasterTests
             Assert.Equal(-1, p_frmDefectLog.cmbProgram.FindStringExact("Pay"))
 
             p.Activate()
+            Scalar("insert into tblDefectLog (DefectId, ProjectId, ModuleId, ProgramId) values ('WEB.00001', 'WEB', 1, 1)")
+            RefuseDeletes("tblProgram", True)
+            Pick(p.cmbPrograms, "Pay")
+            p.btnDelete.PerformClick()
+            Assert.Equal({"Program could not be deleted this time", 1L}, {dialogs.Texts.Last(), Scalar("select count(*) from tblDefectLog")})
+            RefuseDeletes("tblProgram", False)
             Pick(p.cmbPrograms, "Pay")
             p.btnDelete.PerformClick()
             Assert.Equal(0L, Scalar("select count(*) from tblProgram where ProgramId <> 0"))
             m.Activate()
+            Scalar("insert into tblDefectLog (DefectId, ProjectId, ModuleId) values ('WEB.00002', 'WEB', 1)")
+            RefuseDeletes("tblModule", True)
+            Pick(m.cmbModule, "Cart")
+            Press(main.tlbMain, main.Delete)
+            Assert.Equal({"Module could not be deleted this time", 1L}, {dialogs.Texts.Last(), Scalar("select count(*) from tblDefectLog")})
+            RefuseDeletes("tblModule", False)
             Pick(m.cmbModule, "Cart")
             Press(main.tlbMain, main.Delete)
             Assert.Equal(0L, Scalar("select count(*) from tblModule where ModuleId <> 0"))

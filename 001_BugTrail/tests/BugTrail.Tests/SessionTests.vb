@@ -135,6 +135,31 @@ Public Class SessionTests
         Assert.Equal({"ALP-1"}, p_frmDefectLog.cmbDefectId.Items.Cast(Of DataRowView)().Select(Function(r) r(0).ToString()).Where(Function(id) id.Contains("-")))
     End Sub
 
+    ' Project access whose save fails keeps the user's old projects, and a user whose delete fails
+    ' keeps the defects they raised.
+    <Fact>
+    Public Sub FailedProjectAccessSaveOrUserDeleteKeepsTheOldRows()
+        AddUser(3, "ann", 3, "")
+        Scalar("UPDATE tblUserMaster SET ProjectStatus = 'S' WHERE UserId = 3; INSERT INTO tblUserProjects VALUES (3, 1); UPDATE tblDefectLog SET userid = 3;" &
+               "CREATE TRIGGER refuse_insert BEFORE INSERT ON tblUserProjects WHEN new.ProjectId = 2 BEGIN SELECT raise(abort, 'refused'); END")
+        LogIn("Admin", "Change123")
+        Using dialogs As New Dialogs(DialogResult.OK, Once(Sub(f)
+                                                               Dim up As frmUserProjects = CType(f, frmUserProjects)
+                                                               up.lstProjects.SetItemChecked(up.lstProjects.FindStringExact("Beta"), True)
+                                                               up.btnSave.PerformClick()
+                                                               up.btnClose.PerformClick()
+                                                           End Sub))
+            HandleForms.openForm("Users", p_frmMain, False)
+            Pick(p_frmUserMaster.cmbAllUsers, "ann")
+            p_frmUserMaster.btnProjects.PerformClick()
+            Assert.Equal("1", Scalar("select group_concat(ProjectId) from tblUserProjects").ToString())
+            RefuseDeletes("tblUserMaster", True)
+            Pick(p_frmUserMaster.cmbAllUsers, "ann")
+            p_frmUserMaster.btnDelete.PerformClick()
+            Assert.Equal({"User could not be deleted this time", 2L}, {dialogs.Texts.Last(), Scalar("select count(*) from tblDefectLog where userid = 3")})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RoleRightsNoneViewFullApplyAtLogin()
         LogIn("Admin", "Change123")

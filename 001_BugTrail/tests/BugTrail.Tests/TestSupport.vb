@@ -67,6 +67,11 @@ Public Module TestSupport
         Return Sub(f) If seen.Add(f) Then f.BeginInvoke(New MethodInvoker(Sub() act(f)))
     End Function
 
+    ' While refuse is True every delete from table fails in the database, as on a locked file.
+    Public Sub RefuseDeletes(ByVal table As String, ByVal refuse As Boolean)
+        Scalar(If(refuse, "create trigger refuse before delete on " & table & " begin select raise(abort, 'refused'); end", "drop trigger refuse"))
+    End Sub
+
     ' Runs sql on the test database and returns the first value.
     Public Function Scalar(ByVal sql As String) As Object
         Dim cn As IDbConnection = BugTrail.sConnection.open_Connection()
