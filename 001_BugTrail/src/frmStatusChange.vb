@@ -379,13 +379,13 @@ Public Class frmStatusChange
         If blnAll Then
             If strUserStat = "S" Then
                 strSql = "select DefectId from tblDefectLog where status='N' And ProjectId in (select ProjectShortName from ProjectNames where UserId = " & p_modUserId & ")"
-            ElseIf strUserStat = "A" Then
+            ElseIf strUserStat = "A" Or strUserStat = "" Then
                 strSql = "select DefectId from tblDefectLog where status='N' And ProjectId in (select projectId from tblProjects where MyStatus='N')"
             End If
         Else
             If strUserStat = "S" Then
                 strSql = "select DefectId from tblDefectLog where status='N' And ProjectId in (select ProjectShortName from ProjectNames where UserId = " & p_modUserId & ") And DStatus In (Select DefectStatus From tblDStatus Where ArchievalStat = 'N')"
-            ElseIf strUserStat = "A" Then
+            ElseIf strUserStat = "A" Or strUserStat = "" Then
                 strSql = "select DefectId from tblDefectLog where status='N' And ProjectId in (select projectId from tblProjects where MyStatus='N') And DStatus In (Select DefectStatus From tblDStatus Where ArchievalStat = 'N')"
             End If
         End If

@@ -207,7 +207,8 @@ Public Class DefectLogTests
         End Using
     End Sub
 
-    ' A user whose project status is blank gets every project's defects, as with "A".
+    ' A user whose project status is blank gets every project's defects, as with "A", in the defect
+    ' log and in Change Status.
     <Fact>
     Public Sub BlankProjectStatusListsTheDefectsOfEveryProject()
         Seed()
@@ -216,6 +217,9 @@ Public Class DefectLogTests
         Using dialogs As New Dialogs()
             Dim main As frmMain = Open(dialogs)
             Assert.Equal({"(New Defect)", "PRJ.00001"}, Ids(p_frmDefectLog))
+            p_frmStatusChange = Nothing
+            main.mnuStatusChange.PerformClick()
+            Assert.NotEqual(-1, p_frmStatusChange.cmbDefectIds.FindStringExact("PRJ.00001"))
             main.Dispose()
         End Using
     End Sub
