@@ -366,8 +366,8 @@ Public Class frmDocument
 
                     dataR = Cmd.ExecuteReader()
                     ' The Do ... Loop While body works on the row already fetched, so this first
-                    ' Read has to come before the loop.
-                    dataR.Read()
+                    ' Read has to come before the loop. With no rows the document holds no defect.
+                    Dim blnHasRows As Boolean = dataR.Read()
 
                     If dataR Is Nothing Then
                     Else
@@ -382,6 +382,7 @@ Public Class frmDocument
                         Dim sw As StreamWriter = openFile(Application.StartupPath + "\Document1.txt")
 
                         Do
+                            If Not blnHasRows Then Exit Do
 
                             ' This is the closing block for the previous defect: optional system
                             ' information, an "Identified By" table with that defect's reporter,

@@ -166,6 +166,8 @@ Public Class ReportTests
             Assert.Contains("No reset mail", doc)
             Assert.Contains("Bob Tester", doc)
             Assert.Contains("<v:imagedata src=Document\Img4.jpg", doc)
+            f.dtpFromDt.Value = New Date(2030, 1, 1) : f.dtpFromDt.Checked = True
+            Assert.DoesNotContain("Identified By", Export(f, "report.doc", dialogs))
             main.Dispose()
         End Using
     End Sub
